@@ -359,13 +359,13 @@ Public Class ProgressForm
             Label3.Update()
 
             '--プロジェクトフォルダを旧物件フォルダに移動
+            Dim dtLW As System.DateTime
             Try
-                ' The move changes the folder's timestamp, so the original last-write time is read
-                ' first and restored after the move.
-                Dim dtLW As System.DateTime = System.IO.Directory.GetLastWriteTime(MainForm.dbpath + "\" + dirname)
+                ' The move and the dir_info.xml written below change the folder's timestamp, so the
+                ' original last-write time is read first and restored after both.
+                dtLW = System.IO.Directory.GetLastWriteTime(MainForm.dbpath + "\" + dirname)
                 ' Overwrite True merges into an existing destination folder.
                 My.Computer.FileSystem.MoveDirectory(MainForm.dbpath + "\" + dirname, MainForm.dbpath + newDirName + "\" + planname(cnt), True)
-                System.IO.Directory.SetLastWriteTime(MainForm.dbpath + newDirName + "\" + planname(cnt), dtLW)
             Catch exp As Exception
                 ' A failed move is reported and the loop carries on with the next plan.
                 MessageBox.Show("物件名：" + planname(cnt) + "　フォルダのリネーム移動が行えませんでした。" + vbCrLf + exp.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -379,6 +379,7 @@ Public Class ProgressForm
                             ctmtelno2(cnt), ctmtelno3(cnt), ctmfaxno1(cnt), ctmfaxno2(cnt), ctmfaxno3(cnt), _
                             ppno1(cnt), ppno2(cnt), ppno3(cnt), email(cnt), "", "", "", "", "", "", "", "", "", _
                             "", "", MainForm.dbpath + newDirName & "\" + planname(cnt) + "\" + "dir_info.xml")
+                System.IO.Directory.SetLastWriteTime(MainForm.dbpath + newDirName + "\" + planname(cnt), dtLW)
             Catch exp As Exception
             End Try
 
