@@ -301,7 +301,6 @@ namespace PelnoTec
                                 Image thumbnail = CreateThumbnail(image, thumbWidth, thumbHeight);
                                 ImageListListViewThumbnail.Images.Add(thumbnail);
                                 image.Dispose();
-                                thumbnail.Dispose();
                             }
                             // thumbIndex advances only after a successful add, so thumbnail items
                             // stay aligned with ImageListListViewThumbnail. A failed image simply

@@ -33,28 +33,36 @@ namespace PelnoTec
         {
             // Plain substring tests, case-sensitive, anywhere in the text. "d:\x\C:\Windows\y"
             // counts, but "c:\windows" does not.
-            if (value.Contains(Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFilesX86)))
+            if (InFolder(value, System.Environment.SpecialFolder.ProgramFilesX86))
             {
                 return true;
             }
-            if (value.Contains(Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFiles)))
+            if (InFolder(value, System.Environment.SpecialFolder.ProgramFiles))
             {
                 return true;
             }
-            if (value.Contains(Environment.GetFolderPath(System.Environment.SpecialFolder.Windows)))
+            if (InFolder(value, System.Environment.SpecialFolder.Windows))
             {
                 return true;
             }
-            if (value.Contains(Environment.GetFolderPath(System.Environment.SpecialFolder.CommonApplicationData)))
+            if (InFolder(value, System.Environment.SpecialFolder.CommonApplicationData))
             {
                 return true;
             }
-            if (value.Contains(Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData)))
+            if (InFolder(value, System.Environment.SpecialFolder.ApplicationData))
             {
                 return true;
             }
 
             return false;
+        }
+
+        // A system folder the platform does not have is "" (ProgramFiles and Windows under
+        // Mono), which every text contains.
+        private static bool InFolder(string value, Environment.SpecialFolder folder)
+        {
+            string path = Environment.GetFolderPath(folder);
+            return path != "" && value.Contains(path);
         }
 
         public bool RootC_Dir_check(string value)

@@ -1,0 +1,88 @@
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using Xunit;
+
+namespace PelnoTec.Tests
+{
+    /// <summary>Start and browsing through the real main window.</summary>
+    public class MainWindowTests
+    {
+        static string[] Names(ListView list)
+        {
+            return list.Items.Cast<ListViewItem>().Select(i => i.Text).ToArray();
+        }
+
+        [Fact]
+        public void StartReadsTheIniAndListsTheRoot()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A"));
+                File.WriteAllText(Path.Combine(env.DataRoot, "memo.txt"), "x");
+                MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+
+                Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
+                Assert.Equal(new[] { "memo.txt", "邸A" }, Names(list).OrderBy(n => n, System.StringComparer.Ordinal).ToArray());
+                Assert.Equal("フォルダ", list.Items.Cast<ListViewItem>().First(i => i.Text == "邸A").Group.Header);
+                Assert.Equal(View.Details, list.View);
+                Assert.Equal(env.DataRoot, TestEnv.Field<TreeView>(form, "TreeViewDataDir").Nodes[0].Text);
+            }
+        }
+
+        [Fact]
+        public void AFolderOpensFromTheListAndUpReturns()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A", "図面"));
+                MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+
+                list.Items.Cast<ListViewItem>().First(i => i.Text == "邸A").Selected = true;
+                TestEnv.Call(form, "listView_DoubleClick", list, System.EventArgs.Empty);
+                Assert.Equal(env.DataRoot + "\\邸A", form.ribbonLabel.Text);
+                Assert.Equal(new[] { "図面" }, Names(list));
+
+                TestEnv.Call(form, "RibbonButtonUp_Click", null, System.EventArgs.Empty);
+                Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
+                Assert.Equal(new[] { "邸A" }, Names(list));
+            }
+        }
+
+        [Fact]
+        public void AColumnClickSortsAndASecondReverses()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                File.WriteAllText(Path.Combine(env.DataRoot, "a.txt"), new string('x', 3000));
+                File.WriteAllText(Path.Combine(env.DataRoot, "b.txt"), new string('x', 100));
+                File.WriteAllText(Path.Combine(env.DataRoot, "c.txt"), new string('x', 20000));
+                MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+
+                TestEnv.Call(form, "listView_ColumnClick", list, new ColumnClickEventArgs(2));
+                Assert.Equal(new[] { "b.txt", "a.txt", "c.txt" }, Names(list));
+                TestEnv.Call(form, "listView_ColumnClick", list, new ColumnClickEventArgs(2));
+                Assert.Equal(new[] { "c.txt", "a.txt", "b.txt" }, Names(list));
+            }
+        }
+
+        [Fact]
+        public void ClosingWritesTheViewFlags()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                MainRibbonForm form = env.OpenMain();
+                TestEnv.Field<C1.Win.C1Ribbon.RibbonCheckBox>(form, "RibbonCheckBoxThumbNail").Checked = false;
+                TestEnv.Field<C1.Win.C1Ribbon.RibbonCheckBox>(form, "RibbonCheckBoxTreeNode").Checked = false;
+                form.Close();
+
+                Assert.Equal("0", env.Ini.getValueString("Thumbnail_view", "view_flg"));
+                Assert.Equal("0", env.Ini.getValueString("DataDir_view", "view_flg"));
+                Assert.Equal("1", env.Ini.getValueString("View", "Detail_flg"));
+            }
+        }
+    }
+}

@@ -1,0 +1,177 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+
+namespace PelnoTec.Tests
+{
+    /// <summary>
+    /// A temporary HOME whose user Sys_Config.ini (copied from the bundled default) points at a new
+    /// data folder and at a CAD folder holding the files the INI names, so the main window starts
+    /// without a complaint. Tests run one at a time (-parallel none), so the process-wide
+    /// environment and Config may be changed here.
+    /// </summary>
+    sealed class TestEnv : IDisposable
+    {
+        public readonly string Home = Path.Combine(Path.GetTempPath(), "pelnotec-" + Guid.NewGuid().ToString("N"));
+        public readonly string DataRoot;
+        public readonly string CadDir;
+        public static readonly string BinDir = Path.GetDirectoryName(typeof(MainRibbonForm).Assembly.Location);
+
+        public TestEnv()
+        {
+            Environment.SetEnvironmentVariable("HOME", Home);
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Home, ".config"));
+            DataRoot = Path.Combine(Home, "data");
+            CadDir = Path.Combine(Home, "cad");
+            Directory.CreateDirectory(DataRoot);
+            Directory.CreateDirectory(CadDir);
+            Directory.CreateDirectory(Path.GetDirectoryName(IniPath));
+            File.Copy(Path.Combine(BinDir, "Default", Config.INI_NAME), IniPath);
+            Ini.setValueString("Common", "DataRoot", DataRoot);
+            Ini.setValueString("RIKCAD21", "AppPath", CadDir);
+            File.WriteAllText(Path.Combine(CadDir, Ini.getValueString("RIKCAD21", "ExeFile")), "");
+            File.WriteAllText(Path.Combine(CadDir, Ini.getValueString("RIKCAD21", "Template")), "template");
+        }
+
+        /// <summary>The user INI, as a real path (Config.INI_USERPATH joins with '\').</summary>
+        public string IniPath
+        {
+            get { return Config.INI_USERPATH.Replace('\\', '/'); }
+        }
+
+        public IniFileHandler Ini
+        {
+            get { return new IniFileHandler(Config.INI_USERPATH); }
+        }
+
+        /// <summary>Shows the real main window and lets its Load run.</summary>
+        public MainRibbonForm OpenMain()
+        {
+            MainRibbonForm form = new MainRibbonForm();
+            form.Show();
+            Application.DoEvents();
+            // The input focus a window manager gives a new window: its first control, the tree,
+            // then selects its root node, which lists the data folder.
+            Xdotool("windowfocus --sync " + form.Handle);
+            for (int i = 0; i < 20; i++)
+            {
+                Application.DoEvents();
+                Thread.Sleep(10);
+            }
+            return form;
+        }
+
+        public void Dispose()
+        {
+            foreach (Form form in new System.Collections.ArrayList(Application.OpenForms))
+            {
+                form.Dispose();
+            }
+            try { Directory.Delete(Home, true); } catch (IOException) { }
+        }
+
+        public static T Field<T>(object target, string name)
+        {
+            return (T)target.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(target);
+        }
+
+        /// <summary>Calls a private method, such as an event handler, of a form.</summary>
+        public static object Call(object target, string name, params object[] args)
+        {
+            return target.GetType().GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(target, args);
+        }
+
+        /// <summary>
+        /// Clicks, from another thread, the button with this caption in the next window that shows
+        /// one (a message box blocks the test's own thread). Join the thread after the blocking call.
+        /// </summary>
+        public static Thread Answer(string caption)
+        {
+            Thread thread = new Thread(() =>
+            {
+                DateTime deadline = DateTime.Now.AddSeconds(20);
+                while (DateTime.Now < deadline)
+                {
+                    string ids = Xdotool("search --onlyvisible --name \"^" + caption + "$\"");
+                    if (ids != "")
+                    {
+                        Thread.Sleep(300);
+                        Xdotool("mousemove --window " + ids.Split('\n')[0] + " 5 5 click 1");
+                        return;
+                    }
+                    Thread.Sleep(200);
+                }
+            });
+            thread.Start();
+            return thread;
+        }
+
+        /// <summary>
+        /// Runs call on this thread while a timer acts on each window that opens meanwhile: a
+        /// message box has its text noted and its button captioned answer clicked; any other form
+        /// (a dialog, or the form of a common dialog) is handed to onForm. After 20 seconds every
+        /// such form is closed, so a dialog left open fails the test instead of hanging it.
+        /// </summary>
+        public static List<string> Drive(Action call, string answer, Action<Form> onForm)
+        {
+            List<Form> seen = Application.OpenForms.Cast<Form>().ToList();
+            List<Form> before = new List<Form>(seen);
+            List<string> messages = new List<string>();
+            DateTime deadline = DateTime.Now.AddSeconds(20);
+            System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = 200 };
+            timer.Tick += delegate
+            {
+                foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
+                {
+                    if (DateTime.Now > deadline && !before.Contains(form))
+                    {
+                        form.Close();
+                    }
+                    else if (!seen.Contains(form) && form.Visible)
+                    {
+                        seen.Add(form);
+                        if (form.GetType().Name == "MessageBoxForm")
+                        {
+                            // Mono's message box keeps its text in this field.
+                            messages.Add((string)form.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(form));
+                            form.Controls.OfType<Button>().First(b => b.Text == answer).PerformClick();
+                        }
+                        else
+                        {
+                            onForm(form);
+                        }
+                    }
+                }
+            };
+            timer.Start();
+            try
+            {
+                call();
+            }
+            finally
+            {
+                timer.Stop();
+                timer.Dispose();
+            }
+            return messages;
+        }
+
+        static string Xdotool(string args)
+        {
+            ProcessStartInfo psi = new ProcessStartInfo("xdotool", args);
+            psi.UseShellExecute = false;
+            psi.RedirectStandardOutput = true;
+            using (Process p = Process.Start(psi))
+            {
+                string text = p.StandardOutput.ReadToEnd();
+                p.WaitForExit();
+                return text.Trim();
+            }
+        }
+    }
+}
