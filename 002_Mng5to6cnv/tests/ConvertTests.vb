@@ -18,6 +18,7 @@ Public Class ConvertTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(dataDir, True)
+        Directory.Delete(dataDir & "-home", True)
     End Sub
 
     ''' <summary>Copies a test database into the data folder and makes plan folders beside it.</summary>
@@ -72,6 +73,10 @@ Public Class ConvertTests
         ' conversion, out of the test output.
         psi.RedirectStandardOutput = True
         psi.RedirectStandardError = True
+        ' A HOME of its own: Mono's file dialog opens in $HOME/Desktop, or in the folder it last
+        ' used, and stops with a message when that folder is gone.
+        Directory.CreateDirectory(Path.Combine(dataDir & "-home", "Desktop"))
+        psi.EnvironmentVariables("HOME") = dataDir & "-home"
         Dim p As Process = Process.Start(psi)
         Click("参照...")
         WaitWindow("データベースの選択")

@@ -10,6 +10,10 @@ namespace PelnoTec
     {
         private void listView_AfterLabelEdit(object sender, LabelEditEventArgs e)
         {
+            // A second click on a selected name starts the edit; Mono's list then unselects that
+            // item when the groups show it at another place than its index. The code below reads
+            // the edited item from the selection.
+            listView.Items[e.Item].Selected = true;
             if (e.Label == null)
             {
                 e.CancelEdit = true;
@@ -319,8 +323,9 @@ namespace PelnoTec
                 var name1 = Path.GetFileNameWithoutExtension(destPath);
 
                 // The source already sits in the target folder. A copy gets a new " - コピー" name,
-                // but a move would overwrite the file with itself, so it is refused.
-                if (destPath == targetPath)
+                // but a move would overwrite the file with itself, so it is refused. The source is
+                // joined with '\' and the target by Path.Combine, so both are compared with '/'.
+                if (destPath.Replace('\\', '/') == targetPath.Replace('\\', '/'))
                 {
                     //ファイルビューでの同じファイルコピーの場合
                     if (move == false)
