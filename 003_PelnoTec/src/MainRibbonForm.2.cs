@@ -363,6 +363,12 @@ namespace PelnoTec
 
         private void listView_DoubleClick(object sender, EventArgs e)
         {
+            // Mono's list unselects the item of a double-click that the groups show at another
+            // place than its index; that item is still the focused one.
+            if (listView.SelectedItems.Count == 0 && listView.FocusedItem != null)
+            {
+                listView.FocusedItem.Selected = true;
+            }
             if (listView.SelectedItems.Count != 1)
             {
                 return;

@@ -35,20 +35,6 @@ namespace PelnoTec.Tests
             return list.Items.Cast<ListViewItem>().Select(i => i.Text).OrderBy(n => n, StringComparer.Ordinal).ToArray();
         }
 
-        /// <summary>Sends keys or clicks with xdotool and lets the form handle them.</summary>
-        static void Xdo(string args)
-        {
-            using (Process p = Process.Start(new ProcessStartInfo("xdotool", args) { UseShellExecute = false }))
-            {
-                p.WaitForExit();
-            }
-            for (int i = 0; i < 20; i++)
-            {
-                Application.DoEvents();
-                Thread.Sleep(10);
-            }
-        }
-
         /// <summary>Runs call and returns the texts of the message boxes it shows, each answered with answer.</summary>
         static List<string> Messages(Action call, DialogResult answer)
         {
@@ -91,14 +77,14 @@ namespace PelnoTec.Tests
 
                 Select(list, "a.txt");
                 TestEnv.Call(form, "listView_KeyUp", list, new KeyEventArgs(Keys.F2));
-                Xdo("key ctrl+a BackSpace");
-                Xdo("type b.txt");
-                Xdo("key Return");
+                TestEnv.Xdo("key ctrl+a BackSpace");
+                TestEnv.Xdo("type b.txt");
+                TestEnv.Xdo("key Return");
                 Select(list, "邸A");
                 TestEnv.Call(form, "RibbonButtonRename_Click", null, EventArgs.Empty);
-                Xdo("key ctrl+a BackSpace");
-                Xdo("type B");
-                Xdo("key Return");
+                TestEnv.Xdo("key ctrl+a BackSpace");
+                TestEnv.Xdo("type B");
+                TestEnv.Xdo("key Return");
 
                 Assert.Equal(new[] { "B", "b.txt" }, Directory.GetFileSystemEntries(env.DataRoot).Select(Path.GetFileName).OrderBy(n => n, StringComparer.Ordinal));
                 Assert.Equal(new[] { "B", "b.txt" }, Names(list));
@@ -108,10 +94,7 @@ namespace PelnoTec.Tests
         [Fact]
         public void ASecondClickOnTheSelectedNameEditsIt()
         {
-            // As Program.Main does: only then does Mono's list show its groups, folders first, so
-            // an item's place differs from its index. Switched off again for the other tests.
-            Application.EnableVisualStyles();
-            try
+            TestEnv.WithVisualStyles(() =>
             {
                 using (TestEnv env = new TestEnv())
                 {
@@ -122,19 +105,15 @@ namespace PelnoTec.Tests
 
                     Rectangle bounds = Item(list, "a.txt").Bounds;
                     Point onName = list.PointToScreen(new Point(bounds.X + 20, bounds.Y + bounds.Height / 2));
-                    Xdo("mousemove " + onName.X + " " + onName.Y + " click 1 sleep 1 click 1");
-                    Xdo("key ctrl+a BackSpace");
-                    Xdo("type b.txt");
-                    Xdo("key Return");
+                    TestEnv.Xdo("mousemove " + onName.X + " " + onName.Y + " click 1 sleep 1 click 1");
+                    TestEnv.Xdo("key ctrl+a BackSpace");
+                    TestEnv.Xdo("type b.txt");
+                    TestEnv.Xdo("key Return");
 
                     Assert.True(File.Exists(Path.Combine(env.DataRoot, "b.txt")));
                     Assert.Equal(new[] { "b.txt", "邸A" }, Names(list));
                 }
-            }
-            finally
-            {
-                typeof(Application).GetField("visual_styles_enabled", BindingFlags.Static | BindingFlags.NonPublic).SetValue(null, false);
-            }
+            });
         }
 
         [Fact]

@@ -32,23 +32,29 @@ namespace PelnoTec.Tests
         }
 
         [Fact]
-        public void AFolderOpensFromTheListAndUpReturns()
+        public void AFolderOpensByDoubleClickAndUpReturns()
         {
-            using (TestEnv env = new TestEnv())
+            TestEnv.WithVisualStyles(() =>
             {
-                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A", "図面"));
-                MainRibbonForm form = env.OpenMain();
-                ListView list = TestEnv.Field<ListView>(form, "listView");
+                using (TestEnv env = new TestEnv())
+                {
+                    Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A", "図面"));
+                    File.WriteAllText(Path.Combine(env.DataRoot, "memo.txt"), "x");
+                    MainRibbonForm form = env.OpenMain();
+                    ListView list = TestEnv.Field<ListView>(form, "listView");
 
-                list.Items.Cast<ListViewItem>().First(i => i.Text == "邸A").Selected = true;
-                TestEnv.Call(form, "listView_DoubleClick", list, System.EventArgs.Empty);
-                Assert.Equal(env.DataRoot + "\\邸A", form.ribbonLabel.Text);
-                Assert.Equal(new[] { "図面" }, Names(list));
+                    // The folder is shown first but sorts after memo.txt.
+                    System.Drawing.Rectangle bounds = list.Items.Cast<ListViewItem>().First(i => i.Text == "邸A").Bounds;
+                    System.Drawing.Point onName = list.PointToScreen(new System.Drawing.Point(bounds.X + 20, bounds.Y + bounds.Height / 2));
+                    TestEnv.Xdo("mousemove " + onName.X + " " + onName.Y + " click --repeat 2 --delay 100 1");
+                    Assert.Equal(env.DataRoot + "\\邸A", form.ribbonLabel.Text);
+                    Assert.Equal(new[] { "図面" }, Names(list));
 
-                TestEnv.Call(form, "RibbonButtonUp_Click", null, System.EventArgs.Empty);
-                Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
-                Assert.Equal(new[] { "邸A" }, Names(list));
-            }
+                    TestEnv.Call(form, "RibbonButtonUp_Click", null, System.EventArgs.Empty);
+                    Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
+                    Assert.Equal(new[] { "memo.txt", "邸A" }, Names(list));
+                }
+            });
         }
 
         [Fact]

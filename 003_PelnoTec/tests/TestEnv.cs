@@ -161,6 +161,35 @@ namespace PelnoTec.Tests
             return messages;
         }
 
+        /// <summary>Sends keys or clicks with xdotool and lets the forms handle them.</summary>
+        public static void Xdo(string args)
+        {
+            Xdotool(args);
+            for (int i = 0; i < 20; i++)
+            {
+                Application.DoEvents();
+                Thread.Sleep(10);
+            }
+        }
+
+        /// <summary>
+        /// Runs body with visual styles on, as Program.Main starts the program: only then does
+        /// Mono's list show its groups, folders first, so an item's place differs from its index.
+        /// Switched off again for the other tests.
+        /// </summary>
+        public static void WithVisualStyles(Action body)
+        {
+            Application.EnableVisualStyles();
+            try
+            {
+                body();
+            }
+            finally
+            {
+                typeof(Application).GetField("visual_styles_enabled", BindingFlags.Static | BindingFlags.NonPublic).SetValue(null, false);
+            }
+        }
+
         static string Xdotool(string args)
         {
             ProcessStartInfo psi = new ProcessStartInfo("xdotool", args);
