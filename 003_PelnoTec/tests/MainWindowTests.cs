@@ -20,9 +20,13 @@ namespace PelnoTec.Tests
             {
                 Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A"));
                 File.WriteAllText(Path.Combine(env.DataRoot, "memo.txt"), "x");
+                Properties.Settings.Default.MyLocation = new System.Drawing.Point(120, 80);
+                Properties.Settings.Default.MyClientSize = new System.Drawing.Size(900, 650);
                 MainRibbonForm form = env.OpenMain();
                 ListView list = TestEnv.Field<ListView>(form, "listView");
 
+                Assert.Equal(new System.Drawing.Point(120, 80), form.Location);
+                Assert.Equal(new System.Drawing.Size(900, 650), form.ClientSize);
                 Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
                 Assert.Equal(new[] { "memo.txt", "邸A" }, Names(list).OrderBy(n => n, System.StringComparer.Ordinal).ToArray());
                 Assert.Equal("フォルダ", list.Items.Cast<ListViewItem>().First(i => i.Text == "邸A").Group.Header);
@@ -76,18 +80,43 @@ namespace PelnoTec.Tests
         }
 
         [Fact]
-        public void ClosingWritesTheViewFlags()
+        public void ImagesShowInTheThumbnailPane()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                using (System.Drawing.Bitmap red = new System.Drawing.Bitmap(64, 48))
+                {
+                    red.Save(Path.Combine(env.DataRoot, "red.png"), System.Drawing.Imaging.ImageFormat.Png);
+                }
+                MainRibbonForm form = env.OpenMain();
+                ListView thumbnails = TestEnv.Field<ListView>(form, "listThumbnailView");
+
+                Assert.Equal(new[] { "red.png" }, Names(thumbnails));
+                Assert.Equal(new System.Drawing.Size(220, 165), thumbnails.LargeImageList.Images[0].Size);
+            }
+        }
+
+        [Fact]
+        public void ViewTogglesSwitchTheListAndPanesAndClosingWritesTheFlags()
         {
             using (TestEnv env = new TestEnv())
             {
                 MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+                Assert.Equal(View.Details, list.View);
+
+                TestEnv.Field<C1.Win.C1Ribbon.RibbonToggleButton>(form, "RibbonToggleButtonLargeIcons").Pressed = true;
+                Assert.Equal(View.LargeIcon, list.View);
+                Assert.False(TestEnv.Field<C1.Win.C1Ribbon.RibbonToggleButton>(form, "RibbonToggleButtonDetails").Pressed);
                 TestEnv.Field<C1.Win.C1Ribbon.RibbonCheckBox>(form, "RibbonCheckBoxThumbNail").Checked = false;
                 TestEnv.Field<C1.Win.C1Ribbon.RibbonCheckBox>(form, "RibbonCheckBoxTreeNode").Checked = false;
+                Assert.True(TestEnv.Field<SplitContainer>(form, "splitContainer1").Panel1Collapsed);
+                Assert.True(TestEnv.Field<SplitContainer>(form, "splitContainer2").Panel2Collapsed);
                 form.Close();
 
                 Assert.Equal("0", env.Ini.getValueString("Thumbnail_view", "view_flg"));
                 Assert.Equal("0", env.Ini.getValueString("DataDir_view", "view_flg"));
-                Assert.Equal("1", env.Ini.getValueString("View", "Detail_flg"));
+                Assert.Equal("0", env.Ini.getValueString("View", "Detail_flg"));
             }
         }
     }
