@@ -210,7 +210,7 @@ namespace PelnoTec
 
                         DirectoryInfo fileInfo = new DirectoryInfo(file + @"\");
 
-                        if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime <= DateTimePicker02.Value.Date))
+                        if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime < DateTimePicker02.Value.Date.AddDays(1)))
                         {
                             //日付指定なし または 日付範囲内の場合
 
@@ -266,7 +266,7 @@ namespace PelnoTec
                         {
                             FileInfo fileInfo = new FileInfo(file);
 
-                            if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime <= DateTimePicker02.Value.Date))
+                            if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime < DateTimePicker02.Value.Date.AddDays(1)))
                             {
                                 //日付指定なし または 日付範囲内の場合
 

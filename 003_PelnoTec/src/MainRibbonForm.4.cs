@@ -531,11 +531,15 @@ namespace PelnoTec
 
             //フォルダ展開
             //分解
-            string[] currentDirPathary = currentDirPath.Split('\\');
+            // Under Mono the search hands over the folder with '/' below the data root, while the
+            // tree names it root\A\B, and the root holds no '\'. The path is rebuilt as the tree
+            // names it, and the root is split as two parts, as "C:\data" is.
+            currentDirPath = Config.RootDir + currentDirPath.Substring(Config.RootDir.Length).Replace('/', '\\');
+            string[] currentDirPathary = ("\\" + currentDirPath.Substring(Config.RootDir.Length)).Split('\\');
             System.Console.WriteLine(currentDirPathary.Length);
             this.listviewLoad_flg = false;
-            // A two-segment path such as "C:\data" splits into {"C:", "data"} and needs no tree
-            // walk, so the flag is set at once.
+            // The root alone splits into two parts and needs no tree walk, so the flag is set at
+            // once.
             if (currentDirPathary.Length == 2)
             {
                 this.listviewLoad_flg = true;

@@ -12,54 +12,9 @@ namespace PelnoTec.Tests
     /// <summary>The new-folder, sort-setting and folder-info search dialogs, opened as the program opens them.</summary>
     public class DialogTests
     {
-        /// <summary>
-        /// Runs call on this thread while a timer acts on each form that opens meanwhile: a message
-        /// box is noted and closed, any other form is handed to onForm. After 20 seconds every such
-        /// form is closed, so a dialog left open fails the test instead of hanging it.
-        /// </summary>
         static List<string> Drive(Action call, Action<Form> onForm)
         {
-            List<Form> before = Application.OpenForms.Cast<Form>().ToList();
-            List<Form> seen = new List<Form>(before);
-            List<string> messages = new List<string>();
-            DateTime deadline = DateTime.Now.AddSeconds(20);
-            Timer timer = new Timer { Interval = 200 };
-            timer.Tick += delegate
-            {
-                foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
-                {
-                    if (DateTime.Now > deadline && !before.Contains(form))
-                    {
-                        form.Close();
-                    }
-                    else if (!seen.Contains(form) && form.Visible)
-                    {
-                        seen.Add(form);
-                        if (form.GetType().Name == "MessageBoxForm")
-                        {
-                            // Mono's message box keeps its text in this field.
-                            FieldInfo text = form.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic);
-                            messages.Add(text == null ? form.Text : (string)text.GetValue(form));
-                            form.Close();
-                        }
-                        else
-                        {
-                            onForm(form);
-                        }
-                    }
-                }
-            };
-            timer.Start();
-            try
-            {
-                call();
-            }
-            finally
-            {
-                timer.Stop();
-                timer.Dispose();
-            }
-            return messages;
+            return TestEnv.Drive(call, "OK", onForm);
         }
 
         static string[] Names(ListView list)

@@ -38,30 +38,7 @@ namespace PelnoTec.Tests
         /// <summary>Runs call and returns the texts of the message boxes it shows, each answered with answer.</summary>
         static List<string> Messages(Action call, DialogResult answer)
         {
-            List<string> messages = new List<string>();
-            System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = 100 };
-            timer.Tick += delegate
-            {
-                foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
-                {
-                    if (form.GetType().Name == "MessageBoxForm" && form.Visible && form.DialogResult == DialogResult.None)
-                    {
-                        // Mono's message box keeps its text in this field.
-                        messages.Add((string)form.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(form));
-                        form.DialogResult = answer;
-                    }
-                }
-            };
-            timer.Start();
-            try
-            {
-                call();
-            }
-            finally
-            {
-                timer.Dispose();
-            }
-            return messages;
+            return TestEnv.Drive(call, answer.ToString(), f => { });
         }
 
         [Fact]

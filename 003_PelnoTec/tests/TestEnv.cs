@@ -24,6 +24,9 @@ namespace PelnoTec.Tests
 
         public TestEnv()
         {
+            // The window's saved size and place back at their defaults: a test that changes
+            // them would otherwise move every later window.
+            Properties.Settings.Default.Reset();
             Environment.SetEnvironmentVariable("HOME", Home);
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Home, ".config"));
             DataRoot = Path.Combine(Home, "data");
@@ -84,31 +87,6 @@ namespace PelnoTec.Tests
         public static object Call(object target, string name, params object[] args)
         {
             return target.GetType().GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(target, args);
-        }
-
-        /// <summary>
-        /// Clicks, from another thread, the button with this caption in the next window that shows
-        /// one (a message box blocks the test's own thread). Join the thread after the blocking call.
-        /// </summary>
-        public static Thread Answer(string caption)
-        {
-            Thread thread = new Thread(() =>
-            {
-                DateTime deadline = DateTime.Now.AddSeconds(20);
-                while (DateTime.Now < deadline)
-                {
-                    string ids = Xdotool("search --onlyvisible --name \"^" + caption + "$\"");
-                    if (ids != "")
-                    {
-                        Thread.Sleep(300);
-                        Xdotool("mousemove --window " + ids.Split('\n')[0] + " 5 5 click 1");
-                        return;
-                    }
-                    Thread.Sleep(200);
-                }
-            });
-            thread.Start();
-            return thread;
         }
 
         /// <summary>
