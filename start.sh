@@ -10,4 +10,6 @@ case "${1:-}" in
   *) echo "usage: $0 001|002|003" >&2; exit 2 ;;
 esac
 cd "$(dirname "$exe")"
+# Mono's file dialogs open in ~/Desktop and refuse every file while that folder is missing.
+mkdir -p "$HOME/Desktop"
 MONO_IOMAP=all exec mono "$(basename "$exe")"
