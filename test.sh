@@ -4,7 +4,9 @@ set -uo pipefail
 cd "$(dirname "$0")"
 bash build.sh || exit 1
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  # -noreset: otherwise the server resets each time its last client leaves and drops a
+  # program that connects meanwhile.
+  Xvfb :98 -screen 0 1280x1024x24 -noreset >/dev/null 2>&1 &
   XVFB=$!; trap 'kill $XVFB' EXIT; export DISPLAY=:98; sleep 2
 fi
 export MONO_IOMAP=all
