@@ -17,11 +17,6 @@ namespace PelnoTec.Tests
             return TestEnv.Drive(call, "OK", onForm);
         }
 
-        static string[] Names(ListView list)
-        {
-            return list.Items.Cast<ListViewItem>().Select(i => i.Text).ToArray();
-        }
-
         [Fact]
         public void NewFolderButtonMakesTheFolderAndListsIt()
         {
@@ -37,7 +32,7 @@ namespace PelnoTec.Tests
 
                 Assert.Empty(messages);
                 Assert.True(Directory.Exists(Path.Combine(env.DataRoot, "新築邸")));
-                Assert.Contains("新築邸", Names(TestEnv.Field<ListView>(form, "listView")));
+                Assert.Contains("新築邸", TestEnv.Names(TestEnv.Field<ListView>(form, "listView")));
             }
         }
 
@@ -73,7 +68,7 @@ namespace PelnoTec.Tests
                 }
                 MainRibbonForm form = env.OpenMain();
                 ListView list = TestEnv.Field<ListView>(form, "listView");
-                Assert.Equal(new[] { "邸A", "邸B", "邸C" }, Names(list));
+                Assert.Equal(new[] { "邸A", "邸B", "邸C" }, TestEnv.Names(list));
 
                 bool shownNameAscending = false;
                 Drive(() => TestEnv.Call(form, "RibbonButtonViewSort_Click", null, EventArgs.Empty), f =>
@@ -88,7 +83,7 @@ namespace PelnoTec.Tests
                 Assert.True(shownNameAscending);
                 Assert.Equal("1", env.Ini.getValueString("ListViewSort", "ComparerColumn"));
                 Assert.Equal("1", env.Ini.getValueString("ListViewSort", "ComparerOrder"));
-                Assert.Equal(new[] { "邸C", "邸A", "邸B" }, Names(list));
+                Assert.Equal(new[] { "邸C", "邸A", "邸B" }, TestEnv.Names(list));
             }
         }
 
@@ -134,7 +129,7 @@ namespace PelnoTec.Tests
                 TestEnv.Field<Button>(search, "ButtonSearch").PerformClick();
 
                 Assert.Equal("契約済", label);
-                Assert.Equal(new[] { "邸A" }, Names(TestEnv.Field<ListView>(search, "ListViewSearchResult")));
+                Assert.Equal(new[] { "邸A" }, TestEnv.Names(TestEnv.Field<ListView>(search, "ListViewSearchResult")));
             }
         }
     }

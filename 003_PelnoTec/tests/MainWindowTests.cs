@@ -8,11 +8,6 @@ namespace PelnoTec.Tests
     /// <summary>Start and browsing through the real main window.</summary>
     public class MainWindowTests
     {
-        static string[] Names(ListView list)
-        {
-            return list.Items.Cast<ListViewItem>().Select(i => i.Text).ToArray();
-        }
-
         [Fact]
         public void StartReadsTheIniAndListsTheRoot()
         {
@@ -28,7 +23,7 @@ namespace PelnoTec.Tests
                 Assert.Equal(new System.Drawing.Point(120, 80), form.Location);
                 Assert.Equal(new System.Drawing.Size(900, 650), form.ClientSize);
                 Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
-                Assert.Equal(new[] { "memo.txt", "邸A" }, Names(list).OrderBy(n => n, System.StringComparer.Ordinal).ToArray());
+                Assert.Equal(new[] { "memo.txt", "邸A" }, TestEnv.Names(list).OrderBy(n => n, System.StringComparer.Ordinal).ToArray());
                 Assert.Equal("フォルダ", list.Items.Cast<ListViewItem>().First(i => i.Text == "邸A").Group.Header);
                 Assert.Equal(View.Details, list.View);
                 Assert.Equal(env.DataRoot, TestEnv.Field<TreeView>(form, "TreeViewDataDir").Nodes[0].Text);
@@ -52,11 +47,11 @@ namespace PelnoTec.Tests
                     System.Drawing.Point onName = list.PointToScreen(new System.Drawing.Point(bounds.X + 20, bounds.Y + bounds.Height / 2));
                     TestEnv.Xdo("mousemove " + onName.X + " " + onName.Y + " click --repeat 2 --delay 100 1");
                     Assert.Equal(env.DataRoot + "\\邸A", form.ribbonLabel.Text);
-                    Assert.Equal(new[] { "図面" }, Names(list));
+                    Assert.Equal(new[] { "図面" }, TestEnv.Names(list));
 
                     TestEnv.Call(form, "RibbonButtonUp_Click", null, System.EventArgs.Empty);
                     Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
-                    Assert.Equal(new[] { "memo.txt", "邸A" }, Names(list));
+                    Assert.Equal(new[] { "memo.txt", "邸A" }, TestEnv.Names(list));
                 }
             });
         }
@@ -73,9 +68,9 @@ namespace PelnoTec.Tests
                 ListView list = TestEnv.Field<ListView>(form, "listView");
 
                 TestEnv.Call(form, "listView_ColumnClick", list, new ColumnClickEventArgs(2));
-                Assert.Equal(new[] { "b.txt", "a.txt", "c.txt" }, Names(list));
+                Assert.Equal(new[] { "b.txt", "a.txt", "c.txt" }, TestEnv.Names(list));
                 TestEnv.Call(form, "listView_ColumnClick", list, new ColumnClickEventArgs(2));
-                Assert.Equal(new[] { "c.txt", "a.txt", "b.txt" }, Names(list));
+                Assert.Equal(new[] { "c.txt", "a.txt", "b.txt" }, TestEnv.Names(list));
             }
         }
 
@@ -91,7 +86,7 @@ namespace PelnoTec.Tests
                 MainRibbonForm form = env.OpenMain();
                 ListView thumbnails = TestEnv.Field<ListView>(form, "listThumbnailView");
 
-                Assert.Equal(new[] { "red.png" }, Names(thumbnails));
+                Assert.Equal(new[] { "red.png" }, TestEnv.Names(thumbnails));
                 Assert.Equal(new System.Drawing.Size(220, 165), thumbnails.LargeImageList.Images[0].Size);
             }
         }

@@ -78,6 +78,12 @@ namespace PelnoTec.Tests
             try { Directory.Delete(Home, true); } catch (IOException) { }
         }
 
+        /// <summary>The texts of a list's items, in the order of its Items.</summary>
+        public static string[] Names(ListView list)
+        {
+            return list.Items.Cast<ListViewItem>().Select(i => i.Text).ToArray();
+        }
+
         public static T Field<T>(object target, string name)
         {
             return (T)target.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(target);

@@ -70,7 +70,7 @@ namespace PelnoTec.Tests
 
         static string[] Names(MainRibbonForm form)
         {
-            return TestEnv.Field<ListView>(form, "listView").Items.Cast<ListViewItem>().Select(i => i.Text).ToArray();
+            return TestEnv.Names(TestEnv.Field<ListView>(form, "listView"));
         }
 
         [Fact]
