@@ -666,7 +666,7 @@ namespace PelnoTec
             //環境設定ファイル初期設定
             var strDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location);
 
-            if (System.IO.File.Exists(Config.INI_USERPATH) == true ) 
+            if (System.IO.File.Exists(Config.INI_USERPATH) == false ) 
             {
                 //ユーザーフォルダ上で環境設定ファイルコピー
                 try

@@ -114,7 +114,7 @@ namespace PelnoTec
             {
                 ListFolderItems(treeNode.FullPath.ToString(), WithDetail: false);
             }
-            ribbonLabel.Text = treeNode.FullPath.ToString();
+            ribbonLabel.Text = TreeViewDataDir.SelectedNode.FullPath.ToString();
             // The info view is rebuilt only while its tab is showing and it belongs to a different
             // folder than the one just selected.
             if (c1DockingTab.SelectedIndex == 1 & label_tmpdirpath.Text != ribbonLabel.Text)
@@ -153,6 +153,7 @@ namespace PelnoTec
                     return;
                 }
                 RefreshTreeView();
+                TreeViewDataDir.SelectedNode = TreeViewDataDir.TopNode;
             }
             Cursor.Current = Cursors.WaitCursor;
             new DirectoryInfo(FolderPath + "\\");
@@ -466,7 +467,7 @@ namespace PelnoTec
                     if (File.Exists(Config.PresenPath + "\\" + Config.PresenININAME))
                     {
                         PresenConfigSet(Config.PresenPath);
-                        Process.Start("\"" + Config.PresenPath + "\\" + Config.PresenEXENAME + "\"", "\"" + itemPath + "\"");
+                        Process.Start(Config.PresenPath + "\\" + Config.PresenEXENAME, "\"" + itemPath + "\"");
                         return;
                     }
                     MessageBox.Show("PRESEN_R.iniファイルが存在しないため、プレゼンを起動できません。", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);

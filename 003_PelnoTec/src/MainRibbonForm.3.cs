@@ -936,8 +936,9 @@ namespace PelnoTec
             {
                 // The chosen file is copied into the shown folder, overwriting any file of the
                 // same name, unless it is already there. RIKCAD is then opened on the copy in that
-                // folder.
-                if(System.IO.Path.GetDirectoryName(openFileDialog1.FileName) != ribbonLabel.Text)
+                // folder. The dialog's path and the label may differ in '\' and '/', so both are
+                // compared with '/'.
+                if(System.IO.Path.GetDirectoryName(openFileDialog1.FileName).Replace('\\', '/') != ribbonLabel.Text.Replace('\\', '/'))
                 {
                     System.IO.File.Copy(openFileDialog1.FileName, ribbonLabel.Text + @"\" + System.IO.Path.GetFileName(openFileDialog1.FileName), true);
                 }
@@ -952,9 +953,9 @@ namespace PelnoTec
                     MessageBox.Show(ex.Message, "RIKCAD設定書き込み",MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                     return;
                 }
-               // The exe path and the file argument are wrapped in quotes so that paths with
-               // spaces reach RIKCAD as single arguments.
-               System.Diagnostics.Process.Start("\"" + Config.RikcadPath + @"\" + Config.RikcadEXENAME + "\"", "\"" + ribbonLabel.Text + @"\" + System.IO.Path.GetFileName(openFileDialog1.FileName) + "\"");
+               // The file argument is wrapped in quotes so that a path with spaces reaches RIKCAD
+               // as one argument. The exe path is passed as it is: the shell start takes spaces.
+               System.Diagnostics.Process.Start(Config.RikcadPath + @"\" + Config.RikcadEXENAME, "\"" + ribbonLabel.Text + @"\" + System.IO.Path.GetFileName(openFileDialog1.FileName) + "\"");
 
             }
             openFileDialog1.Dispose();

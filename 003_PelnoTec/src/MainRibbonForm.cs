@@ -394,6 +394,17 @@ namespace PelnoTec
                 splitContainer2.Panel2Collapsed = true;
             }
 
+            // The tree pane is read the same way: any value other than "1" hides it.
+            if (iniFileHandler.getValueString("DataDir_view", "view_flg") == "1")
+            {
+                RibbonCheckBoxTreeNode.Checked = true;
+            }
+            else
+            {
+                RibbonCheckBoxTreeNode.Checked = false;
+                splitContainer1.Panel1Collapsed = true;
+            }
+
             // The two toggles are set as a mutually exclusive pair. A missing or non-"1"
             // Detail_flg starts the list in large-icon view.
             if (iniFileHandler.getValueString("View", "Detail_flg") == "1")
@@ -548,7 +559,6 @@ namespace PelnoTec
 
                     IniFileHandler FileCtrl = new IniFileHandler(Config.INI_USERPATH);
 
-                    // The tree flag is saved here but is not read back during load.
                     if (RibbonCheckBoxTreeNode.Checked)
                     {
                         FileCtrl.setValueString("DataDir_view", "view_flg", "1");
@@ -714,11 +724,10 @@ namespace PelnoTec
         /// <param name="adclm">カラムの有無</param>
         private void SetUpListViewColumns(bool adclm)
         {
-            // The handler is added on every call. If this method ran more than once, each header
-            // click would sort several times.
-            listView.ColumnClick += new ColumnClickEventHandler(listView_ColumnClick);
             if (adclm == true)
             {
+                // The columns and their click handler are added once, at load.
+                listView.ColumnClick += new ColumnClickEventHandler(listView_ColumnClick);
                 // The first column is added in small-icon view and then widened again after
                 // switching to details. The name column ends at 330, and the other two columns are
                 // then added after it.

@@ -267,9 +267,9 @@ namespace PelnoTec
 
                 }
 
-                // The executable path and the project path are each quoted, so spaces in them do
-                // not split them.
-                System.Diagnostics.Process.Start("\"" + Config.RikcadPath + "\\" + Config.RikcadEXENAME + "\"", "\"" + filepath + "\"");
+                // The project path is quoted, so spaces in it do not split it. The executable
+                // path is passed as it is: the shell start takes spaces.
+                System.Diagnostics.Process.Start(Config.RikcadPath + "\\" + Config.RikcadEXENAME, "\"" + filepath + "\"");
 
             }
             catch (ArgumentException Excep)

@@ -56,6 +56,7 @@ namespace PelnoTec.Tests
                 string root = Path.Combine(env.Home, "data2");
                 Directory.CreateDirectory(Path.Combine(root, "邸C"));
                 Directory.CreateDirectory(Path.Combine(env.Home, "presen"));
+                env.Ini.setValueString("ListViewSort", "ComparerColumn", "1");
                 MainRibbonForm form = env.OpenMain();
 
                 var messages = TestEnv.Drive(() => TestEnv.Call(form, "RibbonButtonConfig_Click", null, EventArgs.Empty), "OK", f =>
@@ -78,6 +79,9 @@ namespace PelnoTec.Tests
                 Assert.Equal("1", env.Ini.getValueString("RIKCONCIER", "AppStartFlg"));
                 Assert.Equal("1", env.Ini.getValueString("RIKCAD21", "3DSCoodinate"));
                 Assert.Equal("契約済", env.Ini.getValueString("Chk", "Chk01"));
+                // The user's other settings survive OK.
+                Assert.Equal("1", env.Ini.getValueString("ListViewSort", "ComparerColumn"));
+                Assert.Equal("NORMELORConcier.exe", env.Ini.getValueString("RIKCONCIER", "ExeFile"));
                 Assert.Equal(root, Config.RootDir);
                 Assert.Equal("契約済", Config.Freechk[0]);
                 Assert.Equal(root, form.ribbonLabel.Text);

@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
@@ -62,14 +61,14 @@ namespace PelnoTec.Tests
             return names.OrderBy(n => n, StringComparer.Ordinal).ToArray();
         }
 
-        /// <summary>Presses OK in the new-project dialog on folder tg; it stops at the quoted start Mono cannot make.</summary>
+        /// <summary>Presses OK in the new-project dialog on folder tg.</summary>
         static void NewProject(string tg, Action<CheckedListBox> check)
         {
             FormRIKCADstart dialog = new FormRIKCADstart();
             dialog.tgdir = tg;
             dialog.Show();
             check(dialog.CheckedListBox);
-            Assert.Throws<Win32Exception>(() => dialog.btnOK.PerformClick());
+            dialog.btnOK.PerformClick();
         }
 
         [Fact]
@@ -105,6 +104,7 @@ namespace PelnoTec.Tests
                     Assert.Equal("-z", ccf.getValueString("3DSConverter", "DIMENSION_Y"));
                     Assert.Equal("y", ccf.getValueString("3DSConverter", "DIMENSION_Z"));
                     Assert.Equal("gsm", File.ReadAllText(Path.Combine(lib, "Work", "建物GSM_1", "壁.gsm")));
+                    Assert.Contains(tg + "\\邸A.pln", Record(Path.Combine(cad, "RIKCAD21.exe")));
                 }
                 finally
                 {
@@ -132,6 +132,52 @@ namespace PelnoTec.Tests
                 Assert.Equal("3DS import settings", lines[0]);
                 Assert.Contains("DIMENSION_Y   y", lines);
                 Assert.Contains("AUTO_OVERWRITE   NO", lines);
+                Assert.Contains(env.DataRoot + "\\data.pln", Record(Path.Combine(cad, "RIKCAD21.exe")));
+            }
+        }
+
+        [Fact]
+        public void PlnAndDmtFilesStartTheirProgramsOnTheFile()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                string dest = Layout(env, 6);
+                File.WriteAllText(Path.Combine(env.DataRoot, "plan.pln"), "pln");
+                File.WriteAllText(Path.Combine(env.DataRoot, "board.dmt"), "dmt");
+                MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+
+                foreach (string name in new[] { "plan.pln", "board.dmt" })
+                {
+                    list.SelectedItems.Clear();
+                    list.Items.Cast<ListViewItem>().First(i => i.Text == name).Selected = true;
+                    TestEnv.Call(form, "listView_DoubleClick", list, EventArgs.Empty);
+                }
+
+                Assert.Contains(env.DataRoot + "\\plan.pln", Record(Path.Combine(dest, "RIKCAD", "RIKCAD21.exe")));
+                Assert.Contains(env.DataRoot + "\\board.dmt", Record(Path.Combine(dest, "PRESEN", "PRESEN.exe")));
+            }
+        }
+
+        [Fact]
+        public void RikStartOfAFileInTheShownFolderKeepsItAndStartsTheCad()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                string cad = Path.Combine(Layout(env, 6), "RIKCAD");
+                string rik = Path.Combine(Directory.CreateDirectory(Path.Combine(env.DataRoot, "House")).FullName, "Hut.normelor");
+                File.WriteAllText(rik, "house plan");
+                MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+                list.Items[0].Selected = true;
+                TestEnv.Call(form, "listView_DoubleClick", list, EventArgs.Empty);
+
+                System.Threading.Thread chooser = UnCabTests.Choose(rik);
+                TestEnv.Call(form, "RibbonButtonNormelorFileStart_Click", null, EventArgs.Empty);
+                chooser.Join();
+
+                Assert.Equal("house plan", File.ReadAllText(rik));
+                Assert.Contains(env.DataRoot + "\\House\\Hut.normelor", Record(Path.Combine(cad, "RIKCAD21.exe")));
             }
         }
 

@@ -92,7 +92,7 @@ namespace PelnoTec.Tests
         }
 
         [Fact]
-        public void ViewTogglesSwitchTheListAndPanesAndClosingWritesTheFlags()
+        public void ViewTogglesSwitchTheListAndPanesAndTheNextStartRestoresThem()
         {
             using (TestEnv env = new TestEnv())
             {
@@ -112,6 +112,52 @@ namespace PelnoTec.Tests
                 Assert.Equal("0", env.Ini.getValueString("Thumbnail_view", "view_flg"));
                 Assert.Equal("0", env.Ini.getValueString("DataDir_view", "view_flg"));
                 Assert.Equal("0", env.Ini.getValueString("View", "Detail_flg"));
+
+                form = env.OpenMain();
+                Assert.Equal(View.LargeIcon, TestEnv.Field<ListView>(form, "listView").View);
+                Assert.False(TestEnv.Field<C1.Win.C1Ribbon.RibbonCheckBox>(form, "RibbonCheckBoxTreeNode").Checked);
+                Assert.True(TestEnv.Field<SplitContainer>(form, "splitContainer1").Panel1Collapsed);
+                Assert.True(TestEnv.Field<SplitContainer>(form, "splitContainer2").Panel2Collapsed);
+            }
+        }
+
+        [Fact]
+        public void HeaderClicksStillReverseAfterTheSortSetting()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                File.WriteAllText(Path.Combine(env.DataRoot, "a.txt"), "x");
+                File.WriteAllText(Path.Combine(env.DataRoot, "b.txt"), "x");
+                MainRibbonForm form = env.OpenMain();
+                ListView list = TestEnv.Field<ListView>(form, "listView");
+                TestEnv.Drive(() => TestEnv.Call(form, "RibbonButtonViewSort_Click", null, System.EventArgs.Empty), "OK",
+                    f => ((FormSortSetting)f).btnCancel.PerformClick());
+
+                // The list raises its event, as a header click does.
+                TestEnv.Call(list, "OnColumnClick", new ColumnClickEventArgs(0));
+                Assert.Equal(new[] { "b.txt", "a.txt" }, TestEnv.Names(list));
+                TestEnv.Call(list, "OnColumnClick", new ColumnClickEventArgs(0));
+                Assert.Equal(new[] { "a.txt", "b.txt" }, TestEnv.Names(list));
+            }
+        }
+
+        [Fact]
+        public void AVanishedFolderFallsBackToTheRoot()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A"));
+                MainRibbonForm form = env.OpenMain();
+                TreeView tree = TestEnv.Field<TreeView>(form, "TreeViewDataDir");
+                Directory.Move(Path.Combine(env.DataRoot, "邸A"), Path.Combine(env.DataRoot, "邸B"));
+
+                System.Collections.Generic.List<string> messages = TestEnv.Drive(() => tree.SelectedNode = tree.Nodes[0].Nodes[0], "OK", f => { });
+
+                Assert.Equal(new[] { "この階層は存在しませんので最上位階層に移動します。" }, messages);
+                Assert.False(form.IsDisposed);
+                Assert.Same(tree.Nodes[0], tree.SelectedNode);
+                Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
+                Assert.Equal(new[] { "邸B" }, TestEnv.Names(TestEnv.Field<ListView>(form, "listView")));
             }
         }
     }

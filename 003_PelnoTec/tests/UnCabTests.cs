@@ -44,7 +44,7 @@ namespace PelnoTec.Tests
         /// From another thread, types the path into the next open-file dialog and presses Return
         /// (the dialog blocks the test's own thread). Join the thread after the blocking call.
         /// </summary>
-        static Thread Choose(string path)
+        internal static Thread Choose(string path)
         {
             Thread thread = new Thread(() =>
             {
