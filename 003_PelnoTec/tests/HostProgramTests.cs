@@ -149,8 +149,7 @@ namespace PelnoTec.Tests
 
                 foreach (string name in new[] { "plan.pln", "board.dmt" })
                 {
-                    list.SelectedItems.Clear();
-                    list.Items.Cast<ListViewItem>().First(i => i.Text == name).Selected = true;
+                    ListOperationTests.Select(list, name);
                     TestEnv.Call(form, "listView_DoubleClick", list, EventArgs.Empty);
                 }
 
@@ -169,7 +168,7 @@ namespace PelnoTec.Tests
                 File.WriteAllText(rik, "house plan");
                 MainRibbonForm form = env.OpenMain();
                 ListView list = TestEnv.Field<ListView>(form, "listView");
-                list.Items[0].Selected = true;
+                ListOperationTests.Select(list, "House");
                 TestEnv.Call(form, "listView_DoubleClick", list, EventArgs.Empty);
 
                 System.Threading.Thread chooser = UnCabTests.Choose(rik);

@@ -14,7 +14,7 @@ namespace PelnoTec.Tests
     /// <summary>Rename, delete, copy / cut / paste, drag and drop and select all in the real main window's list.</summary>
     public class ListOperationTests
     {
-        static ListViewItem Select(ListView list, params string[] names)
+        internal static ListViewItem Select(ListView list, params string[] names)
         {
             foreach (ListViewItem item in list.Items)
             {
