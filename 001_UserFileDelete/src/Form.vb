@@ -88,12 +88,12 @@ Public Class Form
         Try
 
             ' The folder goes to the recycle bin, so the user can restore it. Only error dialogs
-            ' are shown.
+            ' are shown; cancelling one throws, so it is reported as a failure below.
             My.Computer.FileSystem.DeleteDirectory(
             SettingFilePath,
             FileIO.UIOption.OnlyErrorDialogs,
             FileIO.RecycleOption.SendToRecycleBin,
-            FileIO.UICancelOption.DoNothing
+            FileIO.UICancelOption.ThrowException
                                                   )
 
         Catch ex As Exception

@@ -384,9 +384,10 @@ Public Class ProgressForm
             End Try
 
             ' Each plan adds Int(1000 / count). With 3 plans the bar goes 10, 343, 676, then the
-            ' last plan sets it to 1000, absorbing the rounding.
+            ' last plan sets it to 1000, absorbing the rounding. The first step of 10 can carry the
+            ' sum past 1000 (125 plans end at 1002), so the value stops at the maximum.
             If cnt < dt_cnt - 1 Then
-                ProgressBar.Value = ProgressBar.Value + Int(ProgressBar.Maximum / dt_cnt)
+                ProgressBar.Value = Math.Min(ProgressBar.Value + Int(ProgressBar.Maximum / dt_cnt), ProgressBar.Maximum)
             Else
                 ProgressBar.Value = ProgressBar.Maximum
             End If

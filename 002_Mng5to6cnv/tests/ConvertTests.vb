@@ -148,6 +148,19 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
+    Public Sub ConvertsAHundredAndTwentyFivePlans()
+        ' Mng5many.mdb is Mng5empty.mdb with 125 plans: PlanID k, TabID 0, PlanName 邸001 to 邸125.
+        ' The progress bar's first step and the per-plan steps sum past its maximum here.
+        MakeData("Mng5many.mdb", Enumerable.Range(1, 125).Select(Function(k) "P" & k.ToString("D5")).ToArray())
+        Dim p As Process = Convert("Mng5many.mdb")
+        Click("OK") ' 完了しました。
+        Finish(p)
+
+        Assert.Equal(125, Directory.GetDirectories(Dest("旧物件フォルダ")).Length)
+        Assert.Equal("P00125", File.ReadAllText(Dest("旧物件フォルダ", "邸125", "plan.txt")))
+    End Sub
+
+    <Fact>
     Public Sub RefusesADatabaseWithoutPlans()
         MakeData("Mng5empty.mdb", "P00001")
         Dim p As Process = Convert("Mng5empty.mdb")

@@ -502,10 +502,10 @@ namespace PelnoTec
             try{
                 // The destination name carries a timestamp, so each run copies into a new folder
                 // beneath the chosen one. AllDialogs shows the Windows progress and conflict
-                // dialogs. With DoNothing, a user cancel returns without throwing.
-                FileSystem.CopyDirectory(Config.RootDir, strBackDirName + "\\" + BakDirName, UIOption.AllDialogs, UICancelOption.DoNothing);
+                // dialogs. A user cancel throws, so a part copy is reported as a failure.
+                FileSystem.CopyDirectory(Config.RootDir, strBackDirName + "\\" + BakDirName, UIOption.AllDialogs, UICancelOption.ThrowException);
             }
-            catch (ArgumentException exception){
+            catch (Exception exception){
                 MessageBox.Show("バックアップに失敗しました。\r\n" + exception.Message,"",MessageBoxButtons.OK,MessageBoxIcon.Exclamation);
                 return;
             }

@@ -280,7 +280,11 @@ namespace PelnoTec
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lc_",
                                                                              (string)(CheckedListBox.Items[p].ToString() + ".lcf"));
                         }
-                        catch { }
+                        catch (Exception ex)
+                        {
+                            System.Windows.Forms.MessageBox.Show(CheckedListBox.Items[p].ToString() + "のロード設定を変更できませんでした。\r\n" + ex.Message, "ライブラリロード設定",
+                                                                 System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation);
+                        }
                     }
                 }
                 else
@@ -291,7 +295,11 @@ namespace PelnoTec
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lcf",
                                                                             (string)(CheckedListBox.Items[p].ToString() + ".lc_"));
                         }
-                        catch { }
+                        catch (Exception ex)
+                        {
+                            System.Windows.Forms.MessageBox.Show(CheckedListBox.Items[p].ToString() + "のロード設定を変更できませんでした。\r\n" + ex.Message, "ライブラリロード設定",
+                                                                 System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation);
+                        }
                     }
                 }
             }

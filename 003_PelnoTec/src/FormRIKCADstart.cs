@@ -460,7 +460,11 @@ namespace PelnoTec
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lc_",
                                                                             (string)(CheckedListBox.Items[p].ToString() + ".lcf"));
                         }
-                        catch { }
+                        catch (Exception ex)
+                        {
+                            System.Windows.Forms.MessageBox.Show(CheckedListBox.Items[p].ToString() + "のロード設定を変更できませんでした。\r\n" + ex.Message, "RIKCAD新規作成",
+                                                                 System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation);
+                        }
                     }
                 }
                 else
@@ -472,7 +476,11 @@ namespace PelnoTec
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lcf",
                                                                             (string)(CheckedListBox.Items[p].ToString() + ".lc_"));
                         }
-                        catch { }
+                        catch (Exception ex)
+                        {
+                            System.Windows.Forms.MessageBox.Show(CheckedListBox.Items[p].ToString() + "のロード設定を変更できませんでした。\r\n" + ex.Message, "RIKCAD新規作成",
+                                                                 System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation);
+                        }
                     }
                 }
             }

@@ -194,43 +194,62 @@ namespace PelnoTec
                 files = Directory.EnumerateDirectories(searchStr + @"\", SearchKeyword, SearchOption.AllDirectories);
             }
 
-            foreach (string file in files)
+            // The enumeration reads each folder only when the loop reaches it, so a folder that
+            // cannot be read throws here, outside the entry's own try. The search ends there and
+            // keeps what it found.
+            try
             {
-                int imgKind = 0;
-
-                //ファイル名に指定文字が含まれているかを調べる
-
-                try
+                foreach (string file in files)
                 {
-                    // Each entry is tested again here because the combined search returns files
-                    // and folders mixed, and the two kinds need different icons and size columns.
-                    if (Directory.Exists(file))
+                    int imgKind = 0;
+
+                    //ファイル名に指定文字が含まれているかを調べる
+
+                    try
                     {
-                        //指定文字がファイル名に含まれている場合
-
-                        DirectoryInfo fileInfo = new DirectoryInfo(file + @"\");
-
-                        if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime < DateTimePicker02.Value.Date.AddDays(1)))
+                        // Each entry is tested again here because the combined search returns files
+                        // and folders mixed, and the two kinds need different icons and size columns.
+                        if (Directory.Exists(file))
                         {
-                            //日付指定なし または 日付範囲内の場合
+                            //指定文字がファイル名に含まれている場合
 
-                            if (RadioButton_i.Checked)
+                            DirectoryInfo fileInfo = new DirectoryInfo(file + @"\");
+
+                            if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime < DateTimePicker02.Value.Date.AddDays(1)))
                             {
-                                // Only folders that already passed the name pattern and the date
-                                // range reach this point, so the info criteria narrow those
-                                // results further.
-                                if (SearchDirInfoXML(file))
-                                {
-                                    //物件情報で該当するフォルダ
+                                //日付指定なし または 日付範囲内の場合
 
+                                if (RadioButton_i.Checked)
+                                {
+                                    // Only folders that already passed the name pattern and the date
+                                    // range reach this point, so the info criteria narrow those
+                                    // results further.
+                                    if (SearchDirInfoXML(file))
+                                    {
+                                        //物件情報で該当するフォルダ
+
+                                        //リストビューに表示するアイテムを作成
+                                        listViewItem = new ListViewItem(Path.GetFileName(file), imgKind);
+                                        listViewItem.SubItems.Add(fileInfo.LastWriteTime.ToString());
+                                        listViewItem.SubItems.Add(""); // サイズは空文字
+                                        // The full path sits in column 3, and
+                                        // ListViewSearchResult_DoubleClick reads SubItems[3]. The item
+                                        // must therefore carry exactly three subitems before it, in
+                                        // this order.
+                                        listViewItem.SubItems.Add(file); //探すとき用に格納したファイル名が入っている列
+                                        listViewItem.Tag = "フォルダ";
+                                        //アイテムをリストビューに追加
+                                        ListViewSearchResult.Items.Add(listViewItem);
+
+                                        searchNum++;
+                                    }
+                                }
+                                else
+                                {
                                     //リストビューに表示するアイテムを作成
                                     listViewItem = new ListViewItem(Path.GetFileName(file), imgKind);
                                     listViewItem.SubItems.Add(fileInfo.LastWriteTime.ToString());
                                     listViewItem.SubItems.Add(""); // サイズは空文字
-                                    // The full path sits in column 3, and
-                                    // ListViewSearchResult_DoubleClick reads SubItems[3]. The item
-                                    // must therefore carry exactly three subitems before it, in
-                                    // this order.
                                     listViewItem.SubItems.Add(file); //探すとき用に格納したファイル名が入っている列
                                     listViewItem.Tag = "フォルダ";
                                     //アイテムをリストビューに追加
@@ -239,70 +258,61 @@ namespace PelnoTec
                                     searchNum++;
                                 }
                             }
-                            else
-                            {
-                                //リストビューに表示するアイテムを作成
-                                listViewItem = new ListViewItem(Path.GetFileName(file), imgKind);
-                                listViewItem.SubItems.Add(fileInfo.LastWriteTime.ToString());
-                                listViewItem.SubItems.Add(""); // サイズは空文字
-                                listViewItem.SubItems.Add(file); //探すとき用に格納したファイル名が入っている列
-                                listViewItem.Tag = "フォルダ";
-                                //アイテムをリストビューに追加
-                                ListViewSearchResult.Items.Add(listViewItem);
-
-                                searchNum++;
-                            }
                         }
-                    }
-                    else
-                    {
-                        //指定文字がファイル名に含まれている場合
-
-                        imgKind = 1;    // ファイルのアイコン
-
-                        // dir_info.xml is the per-folder info file read by SearchDirInfoXML, so it
-                        // is kept out of the file results.
-                        if (Path.GetFileName(file) != "dir_info.xml")
+                        else
                         {
-                            FileInfo fileInfo = new FileInfo(file);
+                            //指定文字がファイル名に含まれている場合
 
-                            if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime < DateTimePicker02.Value.Date.AddDays(1)))
+                            imgKind = 1;    // ファイルのアイコン
+
+                            // dir_info.xml is the per-folder info file read by SearchDirInfoXML, so it
+                            // is kept out of the file results.
+                            if (Path.GetFileName(file) != "dir_info.xml")
                             {
-                                //日付指定なし または 日付範囲内の場合
+                                FileInfo fileInfo = new FileInfo(file);
 
-                                //リストビューに表示するアイテムを作成
-                                listViewItem = new ListViewItem(Path.GetFileName(file), imgKind);
-                                listViewItem.SubItems.Add(fileInfo.LastWriteTime.ToString());
-                                // サイズは1バイト以上だったら小数点以下を切り捨てて１を足す
-                                if (fileInfo.Length != 0)
+                                if (!CheckBoxDate.Checked | (CheckBoxDate.Checked && fileInfo.LastWriteTime >= DateTimePicker01.Value.Date && fileInfo.LastWriteTime < DateTimePicker02.Value.Date.AddDays(1)))
                                 {
-                                    // The size is whole kilobytes rounded up by one. For example,
-                                    // 500 bytes gives 0 + 1 = 1 KB and 1500 bytes gives 1 + 1 = 2
-                                    // KB.
-                                    listViewItem.SubItems.Add((((fileInfo.Length) / 1024) + 1).ToString("#,0") + " KB");
-                                }
-                                else
-                                {
-                                    // ファイルサイズが0バイトの場合は0 KBと表示する
-                                    listViewItem.SubItems.Add("0 KB");
-                                }
-                                listViewItem.SubItems.Add(file); //探すとき用に格納したファイル名が入っている列
-                                listViewItem.Tag = "ファイル";
+                                    //日付指定なし または 日付範囲内の場合
 
-                                //アイテムをリストビューに追加
-                                ListViewSearchResult.Items.Add(listViewItem);
+                                    //リストビューに表示するアイテムを作成
+                                    listViewItem = new ListViewItem(Path.GetFileName(file), imgKind);
+                                    listViewItem.SubItems.Add(fileInfo.LastWriteTime.ToString());
+                                    // サイズは1バイト以上だったら小数点以下を切り捨てて１を足す
+                                    if (fileInfo.Length != 0)
+                                    {
+                                        // The size is whole kilobytes rounded up by one. For example,
+                                        // 500 bytes gives 0 + 1 = 1 KB and 1500 bytes gives 1 + 1 = 2
+                                        // KB.
+                                        listViewItem.SubItems.Add((((fileInfo.Length) / 1024) + 1).ToString("#,0") + " KB");
+                                    }
+                                    else
+                                    {
+                                        // ファイルサイズが0バイトの場合は0 KBと表示する
+                                        listViewItem.SubItems.Add("0 KB");
+                                    }
+                                    listViewItem.SubItems.Add(file); //探すとき用に格納したファイル名が入っている列
+                                    listViewItem.Tag = "ファイル";
 
-                                searchNum++;
+                                    //アイテムをリストビューに追加
+                                    ListViewSearchResult.Items.Add(listViewItem);
+
+                                    searchNum++;
+                                }
                             }
                         }
                     }
+                    catch (UnauthorizedAccessException ex)
+                    {
+                        // Only the entry that raised the error is skipped, and the loop carries on
+                        // with the rest.
+                        MessageBox.Show("アクセス権限が無いファイルフォルダがありました。スキップします。\r\n" + ex.Message, "検索", MessageBoxButtons.OK, MessageBoxIcon.Warning);
+                    }
                 }
-                catch (UnauthorizedAccessException ex)
-                {
-                    // Only the entry that raised the error is skipped, and the loop carries on
-                    // with the rest.
-                    MessageBox.Show("アクセス権限が無いファイルフォルダがありました。スキップします。\r\n" + ex.Message, "検索", MessageBoxButtons.OK, MessageBoxIcon.Warning);
-                }
+            }
+            catch (UnauthorizedAccessException ex)
+            {
+                MessageBox.Show("アクセス権限が無いフォルダがあった為、検索を中止しました。\r\n" + ex.Message, "検索", MessageBoxButtons.OK, MessageBoxIcon.Warning);
             }
 
             

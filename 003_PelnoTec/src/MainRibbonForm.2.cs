@@ -95,7 +95,7 @@ namespace PelnoTec
             }
             TreeNode treeNode = new TreeNode();
             treeNode = TreeViewDataDir.SelectedNode;
-            if (TreeViewDataDir.TopNode == TreeViewDataDir.SelectedNode)
+            if (TreeViewDataDir.Nodes[0] == TreeViewDataDir.SelectedNode)
             {
                 ((Control)c1DockingTabPage2).Enabled = false;
                 RibbonButtonUp.Enabled = false;
@@ -196,7 +196,8 @@ namespace PelnoTec
             int thumbWidth = 220;
             int thumbHeight = 165;
             int thumbIndex = 0;
-            // iconIndex starts past the three fixed images and advances once for every file.
+            // iconIndex starts past the three fixed images and advances once for every file whose
+            // icon was added.
             int iconIndex = 3;
             ImageListListViewThumbnail.Images.Clear();
             ImageListListViewThumbnail.ImageSize = new Size(thumbWidth, thumbHeight);
@@ -220,6 +221,7 @@ namespace PelnoTec
                 catch (UnauthorizedAccessException ex)
                 {
                     MessageBox.Show("アクセス権限が無いファイルがありました。このファイルをスキップします。\r\n" + ex.Message, "データフォルダー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+                    iconFailed = true;
                 }
                 if (Path.GetFileName(filePath) == "dir_info.xml")
                 {
@@ -294,14 +296,13 @@ namespace PelnoTec
                     {
                         try
                         {
+                            // Skipping data validation and embedded color management makes
+                            // loading faster. A bad file throws later and is caught below.
                             using (FileStream stream = File.OpenRead(filePath))
+                            using (Image image = Image.FromStream(stream, useEmbeddedColorManagement: false, validateImageData: false))
                             {
-                                // Skipping data validation and embedded color management makes
-                                // loading faster. A bad file throws later and is caught below.
-                                Image image = Image.FromStream(stream, useEmbeddedColorManagement: false, validateImageData: false);
                                 Image thumbnail = CreateThumbnail(image, thumbWidth, thumbHeight);
                                 ImageListListViewThumbnail.Images.Add(thumbnail);
-                                image.Dispose();
                             }
                             // thumbIndex advances only after a successful add, so thumbnail items
                             // stay aligned with ImageListListViewThumbnail. A failed image simply
@@ -319,7 +320,11 @@ namespace PelnoTec
                     listViewItem.Group = listView.Groups[12];
                 }
                 listView.Items.Add(listViewItem);
-                iconIndex++;
+                // Only a file whose icon was added takes up an index.
+                if (!iconFailed)
+                {
+                    iconIndex++;
+                }
             }
             listThumbnailView.EndUpdate();
             listView.EndUpdate();
@@ -334,7 +339,7 @@ namespace PelnoTec
         {
             Bitmap bitmap = new Bitmap(w, h);
             Graphics graphics = Graphics.FromImage(bitmap);
-            graphics.FillRectangle(new SolidBrush(Color.White), 0, 0, w, h);
+            graphics.FillRectangle(Brushes.White, 0, 0, w, h);
             double ratioW = (double)w / (double)image.Width;
             double ratioH = (double)h / (double)image.Height;
             double ratio = Math.Min(ratioW, ratioH);
@@ -389,7 +394,14 @@ namespace PelnoTec
             filePath = ribbonLabel.Text + "\\" + listThumbnailView.SelectedItems[0].Text;
             if (File.Exists(filePath))
             {
-                Process.Start(filePath);
+                try
+                {
+                    Process.Start(filePath);
+                }
+                catch (Exception ex)
+                {
+                    MessageBox.Show(filePath + "\r\nファイルを開けませんでした。\r\n" + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+                }
             }
         }
 
@@ -474,8 +486,15 @@ namespace PelnoTec
                     return;
                 }
                 // Any other file is opened by its shell association. The quotes keep paths that
-                // contain spaces intact.
-                Process.Start("\"" + itemPath + "\"");
+                // contain spaces intact. A file no program is associated with is reported.
+                try
+                {
+                    Process.Start("\"" + itemPath + "\"");
+                }
+                catch (Exception ex)
+                {
+                    MessageBox.Show(itemPath + "\r\nファイルを開けませんでした。\r\n" + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+                }
             }
             RibbonButtonCopy.Enabled = false;
             RibbonButtonCut.Enabled = false;
@@ -559,9 +578,10 @@ namespace PelnoTec
                 // "root\A" becomes ["", "A"] (length 2, already loaded), while "root\A\B" becomes
                 // ["", "A", "B"] and needs "A" expanded first.
                 string[] pathParts = currentPath.Replace(Config.RootDir, "").Split('\\');
+                // A folder that is gone has no node; the root is shown in its place.
                 if (pathParts.Length == 2)
                 {
-                    TreeViewDataDir.SelectedNode = SearchNodeFullpath(TreeViewDataDir.Nodes, currentPath);
+                    TreeViewDataDir.SelectedNode = SearchNodeFullpath(TreeViewDataDir.Nodes, currentPath) ?? TreeViewDataDir.Nodes[0];
                 }
                 else
                 {
@@ -571,18 +591,18 @@ namespace PelnoTec
                         // expanded, so only the final target folder is actually read from disk.
                         ListFolderItems_flg = false;
                         TreeViewDataDir.SelectedNode = SearchNodeFullpath(TreeViewDataDir.Nodes, Config.RootDir + "\\" + pathParts[1]);
-                        TreeViewDataDir.SelectedNode.ExpandAll();
+                        TreeViewDataDir.SelectedNode?.ExpandAll();
                         TreeNode node = SearchNodeFullpath(TreeViewDataDir.Nodes, currentPath);
                         // The first-level node is collapsed again once the target node has been
                         // found. The loaded children stay in the tree.
-                        TreeViewDataDir.SelectedNode.Collapse();
+                        TreeViewDataDir.SelectedNode?.Collapse();
                         ListFolderItems_flg = true;
-                        TreeViewDataDir.SelectedNode = node;
+                        TreeViewDataDir.SelectedNode = node ?? TreeViewDataDir.Nodes[0];
                     }
                     catch (ArgumentException ex)
                     {
                         MessageBox.Show("更新に失敗しました。\r\n" + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
-                        TreeViewDataDir.SelectedNode = TreeViewDataDir.TopNode;
+                        TreeViewDataDir.SelectedNode = TreeViewDataDir.Nodes[0];
                     }
                 }
             }
@@ -774,10 +794,10 @@ namespace PelnoTec
             {
                 Process.Start(targetPath);
             }
-            catch (ArgumentException ex)
+            catch (Exception ex)
             {
                 MessageBox.Show("フォルダが存在しない為、アクセスができません。\r\n" + ex.Message, "WindowsExplorer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
-                TreeViewDataDir.SelectedNode = TreeViewDataDir.TopNode;
+                TreeViewDataDir.SelectedNode = TreeViewDataDir.Nodes[0];
             }
         }
 

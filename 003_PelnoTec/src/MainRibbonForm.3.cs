@@ -49,7 +49,8 @@ namespace PelnoTec
             foreach (ListViewItem itm in listView.Items)
             {
                 // A name clash is checked against the items shown in the list, skipping the item
-                // being edited. A file on disk that the list does not show is not seen here.
+                // being edited. A file on disk that the list does not show is not seen here; the
+                // rename below then fails and is reported.
                 if (itm.Index != e.Item && itm.Text == e.Label.ToString())
                 {
                     MessageBox.Show("指定されたファイル名は既に存在します。別の名前を指定して下さい。", "ファイルまたはフォルダの名の変更エラー", MessageBoxButtons.OK, MessageBoxIcon.Error);
@@ -113,7 +114,7 @@ namespace PelnoTec
                     Microsoft.VisualBasic.FileIO.FileSystem.RenameDirectory(destPath, e.Label);
                 }
             }
-            catch (ArgumentException er)
+            catch (Exception er)
             {
                 MessageBox.Show(er.Message, "変更エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 e.CancelEdit = true;
@@ -123,20 +124,20 @@ namespace PelnoTec
         // ファイルまたはフォルダの存在チェック
         private bool SelectedItemExistsChk(ListView.SelectedListViewItemCollection itms)
         {
-            // This returns on the first item whose Tag is ファイル or フォルダ, so only that one item is
-            // checked for existence.
+            // Every item whose Tag is ファイル or フォルダ is checked; the first one missing is
+            // reported and ends the check.
             for (var i = 0; i < itms.Count; i++)
             {
                 var destPath = ribbonLabel.Text + @"\" + itms[i].Text;
 
                 if (itms[i].Tag.ToString() == "ファイル")
                 {
-                    return FileDirExistsChk(destPath);
+                    if (!FileDirExistsChk(destPath)) return false;
 
                 }
                 if (itms[i].Tag.ToString() == "フォルダ")
                 {
-                    return FileDirExistsChk(destPath);
+                    if (!FileDirExistsChk(destPath)) return false;
                 }
             }
             return true;
@@ -351,11 +352,11 @@ namespace PelnoTec
                             // or the other way round.
                             if (File.Exists(destPath)) //ファイルが存在する場合
                             {
-                                if (!File.Exists(ribbonLabel.Text + @"\" + fileName + ext)) break; // 存在しない場合はその名前を使う
+                                if (!File.Exists(destDir + @"\" + fileName + ext)) break; // 存在しない場合はその名前を使う
                             }
                             else //ディレクトリの存在チェック
                             {
-                                if (!System.IO.Directory.Exists(ribbonLabel.Text + @"\" + fileName + ext)) break; // 存在しない場合はその名前を使う
+                                if (!System.IO.Directory.Exists(destDir + @"\" + fileName + ext)) break; // 存在しない場合はその名前を使う
                             }
 
                                 //最終行の場合は数字をかっここに入れる
@@ -674,6 +675,12 @@ namespace PelnoTec
                             var style = fnt1.Style | FontStyle.Bold | FontStyle.Underline;
                             var fnt2 = new Font(fnt1.FontFamily, fnt1.Size, style);
                             item.Font = fnt2;
+                            // A font made here on an earlier pass is no longer used; the list's own
+                            // font stays.
+                            if (fnt1 != li.Font)
+                            {
+                                fnt1.Dispose();
+                            }
                             item.BackColor = SystemColors.Highlight;
                             item.ForeColor = Color.White;
 
@@ -741,6 +748,8 @@ namespace PelnoTec
                         var style = fnt1.Style ^ (FontStyle.Bold | FontStyle.Underline);
                         var fnt2 = new Font(fnt1.FontFamily, fnt1.Size, style);
                         _pointedListViewItem.Font = fnt2;
+                        // The underlined font was made above for the highlight and is no longer used.
+                        fnt1.Dispose();
                         _pointedListViewItem.BackColor = Color.White;
                         _pointedListViewItem.ForeColor = SystemColors.WindowText;
                     }
@@ -951,6 +960,7 @@ namespace PelnoTec
                 catch(ArgumentException ex)
                 {
                     MessageBox.Show(ex.Message, "RIKCAD設定書き込み",MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+                    openFileDialog1.Dispose();
                     return;
                 }
                // The file argument is wrapped in quotes so that a path with spaces reaches RIKCAD

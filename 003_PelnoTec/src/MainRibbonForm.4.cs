@@ -89,6 +89,8 @@ namespace PelnoTec
                         MessageBox.Show("フォルダ名称の変更に失敗しました。\r\n" + er.Message, "フォルダリネーム", MessageBoxButtons.OK, MessageBoxIcon.Stop);
                         return;
                     }
+                    // One gallery file is enough: the folder is renamed once.
+                    break;
                 }
             }
             // The refresh makes the new or renamed folder visible in the list.
@@ -154,7 +156,7 @@ namespace PelnoTec
             {
                 System.Diagnostics.Process.Start(pathstr + "\\RIK物件管理システム操作マニュアル.pdf");
             }
-            catch (System.ArgumentException er)
+            catch (System.Exception er)
             {
                 MessageBox.Show(er.Message, "サンプルフォルダ開く", MessageBoxButtons.OK, MessageBoxIcon.Warning);
             }
@@ -334,10 +336,12 @@ namespace PelnoTec
                         }
                     }
                 }
-                catch
+                catch (Exception er)
                 {
                     // On any read or parse failure, fields already filled from the file are reset,
-                    // so partial data is not shown.
+                    // so partial data is not shown. The user is told, as OK would save the blank
+                    // fields over the file.
+                    MessageBox.Show("XMLファイルの読み込みに失敗しました。\r\n" + er.Message, "情報の表示", MessageBoxButtons.OK, MessageBoxIcon.Warning);
                     infoViewClear();
                 }
             }
@@ -499,7 +503,7 @@ namespace PelnoTec
                 // Save replaces any existing dir_info.xml in the current folder.
                 datadir.Save(xmlfilepath);
             }
-            catch (System.ArgumentException er)
+            catch (System.Exception er)
             {
                 MessageBox.Show("XMLファイルの作成に失敗しました。\r\n" + er.Message, "情報の保存", MessageBoxButtons.OK, MessageBoxIcon.Warning);
                 return;
@@ -548,10 +552,10 @@ namespace PelnoTec
 
 
             //ツリー階層を開く
-            TreeViewDataDir.SelectedNode = TreeViewDataDir.TopNode;
-            // The path is walked from its third segment on, under the top tree node, which stands
-            // for the first two segments. For "C:\data\A\B", cnt 3 matches "A" under the top node
-            // and cnt 4 matches "B" under "A".
+            TreeViewDataDir.SelectedNode = TreeViewDataDir.Nodes[0];
+            // The path is walked from its third segment on, under the root node, which stands for
+            // the first two segments. For "C:\data\A\B", cnt 3 matches "A" under the root node and
+            // cnt 4 matches "B" under "A".
             if (currentDirPathary.Length > 2)
             {
                 int cnt = 1;

@@ -271,8 +271,9 @@ namespace PelnoTec
                 catch (Exception ex)
                 {
                     MessageBox.Show("Sys_config.iniをユーザーフォルダーへコピーできませんでした。\r\n" + ex.Message, "環境設定ファイルエラー", MessageBoxButtons.OK, MessageBoxIcon.Hand);
-                    // If the copy fails, loading stops here. The form stays open with the commands
-                    // disabled, because Close is not called on this path.
+                    // Without the user copy no setting can be read, so the form closes, as it does
+                    // when the bundled file is missing.
+                    Close();
                     return;
                 }
             }
@@ -678,6 +679,7 @@ namespace PelnoTec
                 RibbonButtonWinExp.Enabled = false;
                 c1DockingTabPage2.Enabled = false;
                 RibbonButtonPaste.Enabled = false;
+                ToolStripMenuItemPaste.Enabled = false;
                 ToolStripMenuItemName.Visible = false;
                 ToolStripMenuItemWinExp.Visible = false;
             }
@@ -821,8 +823,8 @@ namespace PelnoTec
         /// <returns>true=データフォルダーが存在しない,もしくはwin系システムフォルダーに設定されている。 false=存在している</returns>
         private bool RootDir_Check()
         {
-            // All three checks run one after another. The result of the last dialog that was shown
-            // wins, so an earlier true can be overwritten by a later false.
+            // All three checks run one after another. Once a dialog has asked to exit, a later
+            // dialog cannot take that back.
             bool rtn = false;
             //データが存在するかチェック
             bool isExistFolder = System.IO.Directory.Exists(Config.RootDir);
@@ -840,14 +842,14 @@ namespace PelnoTec
             {
                 //win系システムフォルダーに設定されている。
                 MessageBox.Show("現在設定されているフォルダーはWindowsのシステムフォルダの為、表示できません。", "データフォルダーエラー", MessageBoxButtons.OK, MessageBoxIcon.Hand);
-                rtn = ShowconfigDialog();
+                rtn |= ShowconfigDialog();
             }
 
             if (vd.RootC_Dir_check(Config.RootDir))
             {
                 //ルートフォルダ(C:\\直下):C:\\XXXX
                 MessageBox.Show("現在設定されているフォルダーはルートフォルダ(C:\\直下)の為、表示できません。", "データフォルダーエラー", MessageBoxButtons.OK, MessageBoxIcon.Hand);
-                rtn = ShowconfigDialog();
+                rtn |= ShowconfigDialog();
             }
             return rtn;
         }

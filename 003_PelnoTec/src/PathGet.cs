@@ -106,11 +106,10 @@ namespace PelnoTec
                 try
                 {
                     // Here the key is under HKEY_LOCAL_MACHINE, and the value named by "name"
-                    // holds the path directly. A missing value gives null, which is returned as
-                    // is.
+                    // holds the path directly. A missing value falls back to the manual path.
                     using (Microsoft.Win32.RegistryKey GetKey = Registry.LocalMachine.OpenSubKey(ExeRegKey, false))
                     {
-                        presenPath = (string)GetKey.GetValue(keyName);
+                        presenPath = (string)GetKey.GetValue(keyName) ?? IniFile.getValueString("PRESEN", "AppPath");
                     }
                 }
                 catch
@@ -142,7 +141,7 @@ namespace PelnoTec
                 {
                     using (Microsoft.Win32.RegistryKey GetKey = Registry.LocalMachine.OpenSubKey(ExeRegKey, false))
                     {
-                        retuchPath = (string)GetKey.GetValue(keyName);
+                        retuchPath = (string)GetKey.GetValue(keyName) ?? IniFile.getValueString("RETOUCH", "AppPath");
                     }
                 }
                 catch

@@ -36,7 +36,8 @@ namespace PelnoTec
             {
                 using (Microsoft.Win32.RegistryKey RegUserSubV = rk.OpenSubKey(_regkey, false))
                 {
-                    RegUserPath = (string)RegUserSubV.GetValue("");
+                    // A key without a default value gives "", and so an empty path.
+                    RegUserPath = (string)RegUserSubV.GetValue("", "");
                 }
             }
             catch (System.Exception Excep)

@@ -31,8 +31,8 @@ namespace PelnoTec
 
         public bool WinSysDir_check(string value)
         {
-            // Plain substring tests, case-sensitive, anywhere in the text. "d:\x\C:\Windows\y"
-            // counts, but "c:\windows" does not.
+            // Plain substring tests in any letter case, anywhere in the text, as Windows paths
+            // ignore case. "d:\x\C:\Windows\y" and "c:\windows" both count.
             if (InFolder(value, System.Environment.SpecialFolder.ProgramFilesX86))
             {
                 return true;
@@ -62,7 +62,7 @@ namespace PelnoTec
         private static bool InFolder(string value, Environment.SpecialFolder folder)
         {
             string path = Environment.GetFolderPath(folder);
-            return path != "" && value.Contains(path);
+            return path != "" && value.IndexOf(path, StringComparison.OrdinalIgnoreCase) >= 0;
         }
 
         public bool RootC_Dir_check(string value)

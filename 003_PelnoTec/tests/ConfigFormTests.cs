@@ -103,13 +103,14 @@ namespace PelnoTec.Tests
                 dialog.TabControlConfig.SelectedTab = dialog.TabPageBackUp;
                 string before = DateTime.Now.ToString("yyyyMMddHHmmss");
 
-                var messages = TestEnv.Drive(() => dialog.btnBackUp.PerformClick(), "OK", f =>
+                Func<System.Collections.Generic.List<string>> backup = () => TestEnv.Drive(() => dialog.btnBackUp.PerformClick(), "OK", f =>
                 {
                     // Mono's folder browser: the folder is chosen on the dialog its tree belongs to, then OK.
                     TreeView tree = f.Controls.OfType<TreeView>().Single();
                     TestEnv.Field<FolderBrowserDialog>(tree, "parentDialog").SelectedPath = target;
                     f.Controls.OfType<Button>().First(b => b.Text == "OK").PerformClick();
                 });
+                var messages = backup();
 
                 Assert.Equal(new[] { "データフォルダのバックアップを行います。\r\n(データ容量によっては数分かかることがあります。)\r\nバックアップを行いますか？",
                     "バックアップを完了しました" }, messages);
@@ -118,6 +119,11 @@ namespace PelnoTec.Tests
                 Assert.InRange(string.CompareOrdinal(stamp, before), 0, int.MaxValue);
                 Assert.InRange(string.CompareOrdinal(stamp, DateTime.Now.ToString("yyyyMMddHHmmss")), int.MinValue, 0);
                 Assert.Equal("plan", File.ReadAllText(Path.Combine(copy, "邸A", "plan.txt")));
+
+                // A folder the user may not write to: the failure is reported.
+                TestEnv.AsOrdinaryUser(target, "555", () => messages = backup());
+                Assert.StartsWith("バックアップに失敗しました。", messages.Last());
+                Assert.Equal(new[] { copy }, Directory.GetDirectories(target));
             }
         }
     }

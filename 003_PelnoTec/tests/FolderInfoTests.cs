@@ -80,5 +80,21 @@ namespace PelnoTec.Tests
                 Assert.False(File.Exists(Path.Combine(env.DataRoot, "邸A", "dir_info.xml")));
             }
         }
+
+        [Fact]
+        public void SavingIntoAFolderThatIsGoneIsReported()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A"));
+                MainRibbonForm form = OpenInfoTab(env, "邸A");
+                form.txtBukkenName.Text = "山田様邸";
+                Directory.Delete(Path.Combine(env.DataRoot, "邸A"));
+                var messages = TestEnv.Drive(() => TestEnv.Call(form, "btnOK_Click", null, EventArgs.Empty), "OK", f => { });
+
+                Assert.StartsWith("XMLファイルの作成に失敗しました。", messages.Single());
+                Assert.False(form.IsDisposed);
+            }
+        }
     }
 }

@@ -116,6 +116,10 @@ namespace PelnoTec.Tests
                 Assert.StartsWith("cancel フォルダまたはファイル名に次の文字などは使えません", rename("x/y.txt", DialogResult.OK));
                 Assert.StartsWith("cancel フォルダまたはファイル名の文字数が大きすぎます", rename(new string('n', 250 - env.DataRoot.Length) + ".txt", DialogResult.OK));
                 Assert.Equal(new[] { "a.txt", "c.txt" }, Directory.GetFiles(env.DataRoot).Select(Path.GetFileName).OrderBy(n => n, StringComparer.Ordinal));
+                // A name taken on disk since the list was shown: the rename fails and is reported.
+                File.WriteAllText(Path.Combine(env.DataRoot, "d.txt"), "d");
+                Assert.Matches("^cancel .", rename("d.txt", DialogResult.OK));
+                Assert.Equal("d", File.ReadAllText(Path.Combine(env.DataRoot, "d.txt")));
 
                 Assert.StartsWith("拡張子を変更すると", rename("a.doc", DialogResult.Yes));
                 Assert.True(File.Exists(Path.Combine(env.DataRoot, "a.doc")));

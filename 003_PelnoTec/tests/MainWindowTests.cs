@@ -1,3 +1,4 @@
+using System;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
@@ -158,6 +159,95 @@ namespace PelnoTec.Tests
                 Assert.Same(tree.Nodes[0], tree.SelectedNode);
                 Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
                 Assert.Equal(new[] { "邸B" }, TestEnv.Names(TestEnv.Field<ListView>(form, "listView")));
+            }
+        }
+
+        [Fact]
+        public void RefreshShowsTheRootWhenTheShownFolderOrItsParentIsGone()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A", "図面"));
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸B", "図面"));
+                MainRibbonForm form = env.OpenMain();
+                TreeView tree = TestEnv.Field<TreeView>(form, "TreeViewDataDir");
+                Action<string> open = name =>
+                {
+                    TreeNode node = tree.Nodes[0].Nodes.Cast<TreeNode>().First(n => n.Text == name);
+                    node.Expand();
+                    tree.SelectedNode = node.Nodes[0];
+                    Assert.Equal(env.DataRoot + "\\" + name + "\\図面", form.ribbonLabel.Text);
+                };
+                Action<string[]> refreshShowsRoot = names =>
+                {
+                    TestEnv.Call(form, "RibbonButtonRefresh_Click", null, EventArgs.Empty);
+                    Assert.Same(tree.Nodes[0], tree.SelectedNode);
+                    Assert.Equal(env.DataRoot, form.ribbonLabel.Text);
+                    Assert.Equal(names, TestEnv.Names(TestEnv.Field<ListView>(form, "listView")).OrderBy(n => n, StringComparer.Ordinal));
+                };
+
+                open("邸A");
+                Directory.Delete(Path.Combine(env.DataRoot, "邸A", "図面"));
+                refreshShowsRoot(new[] { "邸A", "邸B" });
+                open("邸B");
+                Directory.Delete(Path.Combine(env.DataRoot, "邸B"), true);
+                refreshShowsRoot(new[] { "邸A" });
+            }
+        }
+
+        [Fact]
+        public void TheFirstFolderOfAScrolledTreeIsNoRoot()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                for (int i = 0; i < 80; i++)
+                {
+                    Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸" + i.ToString("D2")));
+                }
+                MainRibbonForm form = env.OpenMain();
+                TreeView tree = TestEnv.Field<TreeView>(form, "TreeViewDataDir");
+                C1.Win.C1Ribbon.RibbonButton up = TestEnv.Field<C1.Win.C1Ribbon.RibbonButton>(form, "RibbonButtonUp");
+                TreeNode node = tree.Nodes[0].Nodes[40];
+                tree.TopNode = node;
+                Assert.Same(node, tree.TopNode);
+
+                tree.SelectedNode = node;
+                Assert.True(up.Enabled);
+                tree.SelectedNode = tree.Nodes[0];
+                Assert.False(up.Enabled);
+            }
+        }
+
+        [Fact]
+        public void WhatNoProgramCanOpenIsReported()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                Directory.CreateDirectory(Path.Combine(env.DataRoot, "邸A"));
+                File.WriteAllText(Path.Combine(env.DataRoot, "memo.txt"), "x");
+                string manual = Path.Combine(TestEnv.BinDir, "RIK物件管理システム操作マニュアル.pdf");
+                File.WriteAllText(manual, "%PDF-1.4");
+                try
+                {
+                    MainRibbonForm form = env.OpenMain();
+                    ListView list = TestEnv.Field<ListView>(form, "listView");
+                    TreeView tree = TestEnv.Field<TreeView>(form, "TreeViewDataDir");
+                    Func<string, object, string> message = (handler, sender) =>
+                        TestEnv.Drive(() => TestEnv.Call(form, handler, sender, EventArgs.Empty), "OK", f => { }).Single();
+
+                    Assert.NotEmpty(message("RibbonButtonHelp_Click", null));
+                    ListOperationTests.Select(list, "memo.txt");
+                    Assert.Contains("ファイルを開けませんでした。", message("listView_DoubleClick", list));
+                    // Explorer on a folder that is gone: the root is shown.
+                    tree.SelectedNode = tree.Nodes[0].Nodes[0];
+                    Directory.Delete(Path.Combine(env.DataRoot, "邸A"));
+                    Assert.StartsWith("フォルダが存在しない為、アクセスができません。", message("RibbonButtonWinExp_Click", null));
+                    Assert.Same(tree.Nodes[0], tree.SelectedNode);
+                }
+                finally
+                {
+                    File.Delete(manual);
+                }
             }
         }
     }

@@ -52,6 +52,26 @@ namespace PelnoTec.Tests
         }
 
         [Fact]
+        public void AFolderTheUserCannotReadEndsTheSearchWithAMessage()
+        {
+            using (TestEnv env = new TestEnv())
+            {
+                MakeData(env);
+                FormSearch search = OpenSearch(env.OpenMain());
+                string[] found = null;
+                var messages = new System.Collections.Generic.List<string>();
+                TestEnv.AsOrdinaryUser(Path.Combine(env.DataRoot, "邸A"), "0",
+                    () => messages = TestEnv.Drive(() => found = Search(search), "OK", f => { }));
+
+                Assert.StartsWith("アクセス権限が無いフォルダがあった為、検索を中止しました。", messages.Single());
+                // The first level is listed before any folder is read.
+                Assert.Contains("邸A", found);
+                Assert.Contains("邸B", found);
+                Assert.Equal(found.Length + "個", TestEnv.Field<ToolStripStatusLabel>(search, "toolStripStatusLabel").Text);
+            }
+        }
+
+        [Fact]
         public void TheDateRangeKeepsEntriesWrittenFromItsFirstToItsLastDay()
         {
             using (TestEnv env = new TestEnv())

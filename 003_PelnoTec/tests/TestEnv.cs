@@ -4,6 +4,7 @@ using System.Diagnostics;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using System.Runtime.InteropServices;
 using System.Threading;
 using System.Windows.Forms;
 
@@ -171,6 +172,32 @@ namespace PelnoTec.Tests
             finally
             {
                 typeof(Application).GetField("visual_styles_enabled", BindingFlags.Static | BindingFlags.NonPublic).SetValue(null, false);
+            }
+        }
+
+        [DllImport("libc")]
+        static extern int setfsuid(int fsuid);
+
+        [DllImport("libc")]
+        static extern int chmod(string path, int mode);
+
+        /// <summary>
+        /// Gives path the rights mode (octal digits as text, e.g. "500") and runs body on this
+        /// thread with the file rights of an ordinary user: the tests run as root, whom no rights
+        /// stop. The rights are given back afterwards.
+        /// </summary>
+        public static void AsOrdinaryUser(string path, string mode, Action body)
+        {
+            chmod(path, Convert.ToInt32(mode, 8));
+            setfsuid(65534);
+            try
+            {
+                body();
+            }
+            finally
+            {
+                setfsuid(0);
+                chmod(path, Convert.ToInt32("755", 8));
             }
         }
 

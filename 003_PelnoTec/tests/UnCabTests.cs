@@ -78,12 +78,14 @@ namespace PelnoTec.Tests
         {
             using (TestEnv env = new TestEnv())
             {
-                string cab = MakeCab(env, "house.normelor", "plan.gsm", "部品/壁.txt");
+                string cab = MakeCab(env, "house.normelor", "plan.gsm", "roof.GSM", "部品/壁.txt");
                 MainRibbonForm form = env.OpenMain();
-                RikImport(cab, form);
+                // Two gallery files rename the folder once, without a failure message.
+                Assert.Empty(TestEnv.Drive(() => RikImport(cab, form), "OK", f => { }));
 
                 string dir = Path.Combine(env.DataRoot, "建物GSM_house");
                 Assert.Equal("plan.gsm", File.ReadAllText(Path.Combine(dir, "plan.gsm")));
+                Assert.Equal("roof.GSM", File.ReadAllText(Path.Combine(dir, "roof.GSM")));
                 Assert.Equal("部品/壁.txt", File.ReadAllText(Path.Combine(dir, "部品", "壁.txt")));
                 Assert.Equal(new[] { "建物GSM_house" }, Names(form));
             }
