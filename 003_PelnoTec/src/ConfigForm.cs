@@ -3,8 +3,6 @@ using System.Drawing;
 using System.Reflection;
 using System.Windows.Forms;
 using Microsoft.VisualBasic.FileIO;
-using PelnoTec.Properties;
-using Image = System.Drawing.Image;
 
 namespace PelnoTec
 {
@@ -546,7 +544,6 @@ namespace PelnoTec
                 string FILE_PATH_FOR_SET = Config.RootDir + "\\" + strFileName;               // データフォルダーのルートディレクトリに解凍
 
                 try {
-                    new UnCab();
                     UnCab.CabExtractArchive(OFD.FileName, FILE_PATH_FOR_SET);
                 }
                 catch (Exception exception)
@@ -579,8 +576,8 @@ namespace PelnoTec
             }
 
             //Windowsフォルダーorシステムフォルダーが指定された場合、再度指定するようエラーメッセージを表示する
-            Vaildation Valil = new Vaildation();
-            if (Valil.WinSysDir_check(txtboxDataPath.Text.Trim()))
+            Vaildation validation = new Vaildation();
+            if (validation.WinSysDir_check(txtboxDataPath.Text.Trim()))
             {
                 txtboxDataPath.BackColor=Color.Red;
                 lblDescriptionData.Visible=true;
@@ -592,7 +589,7 @@ namespace PelnoTec
             }
 
             //C:\直下の場合、再度指定するようエラーメッセージを表示する
-            if (Valil.RootC_Dir_check(txtboxDataPath.Text.Trim()))
+            if (validation.RootC_Dir_check(txtboxDataPath.Text.Trim()))
             {
                 txtboxDataPath.BackColor=Color.Red;
                 lblDescriptionData.Visible=true;
@@ -760,10 +757,9 @@ namespace PelnoTec
 
 
             try {
-                var PathGet = new PathGet();
                 // The settings are already written by this point. A failure here is only reported,
                 // and the form still closes.
-                Config.RikcadPath = PathGet.GetRikcadPath();
+                Config.RikcadPath = new PathGet().GetRikcadPath();
             }
             catch (Exception exception)
             {

@@ -1,5 +1,4 @@
 using System;
-using System.Diagnostics;
 using System.IO;
 
 namespace PelnoTec
@@ -164,15 +163,13 @@ namespace PelnoTec
 
         private void btlAllOn_Click(object sender, EventArgs e)
         {
-            var loopTo = CheckedListBox.Items.Count - 1;
-            for (int i = 0; i <= loopTo; i++)
+            for (int i = 0; i <= CheckedListBox.Items.Count - 1; i++)
                 CheckedListBox.SetItemChecked(i, true);
         }
 
         private void btnAllClear_Click(object sender, EventArgs e)
         {
-            var loopTo = CheckedListBox.Items.Count - 1;
-            for (int i = 0; i <= loopTo; i++)
+            for (int i = 0; i <= CheckedListBox.Items.Count - 1; i++)
                 CheckedListBox.SetItemChecked(i, false);
         }
 
@@ -183,10 +180,10 @@ namespace PelnoTec
             string s1 = "";
             string s2 = "*.lc_";
             // RIKCAD本体が起動していないとき、RIKCADが起動中なら
-            var z = new ProcessApp();          
+            var processApp = new ProcessApp();
             // A result of 0 lists both .lcf and .lc_ files. Otherwise both patterns are "*.lc_",
             // so loaded .lcf libraries are left out of the list.
-            if ( z.ProcessExists("RIKCAD")==0 )
+            if ( processApp.ProcessExists("RIKCAD")==0 )
             {
                 s1 = "*.lcf";
                 LabelRIKCAD.Visible = false;
@@ -278,7 +275,7 @@ namespace PelnoTec
                             // RenameFile takes the new name without a directory, so the file stays
                             // in _l_path.
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lc_",
-                                                                             (string)(CheckedListBox.Items[p].ToString() + ".lcf"));
+                                                                             CheckedListBox.Items[p].ToString() + ".lcf");
                         }
                         catch (Exception ex)
                         {
@@ -293,7 +290,7 @@ namespace PelnoTec
                     {
                         try {
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lcf",
-                                                                            (string)(CheckedListBox.Items[p].ToString() + ".lc_"));
+                                                                            CheckedListBox.Items[p].ToString() + ".lc_");
                         }
                         catch (Exception ex)
                         {

@@ -1,5 +1,4 @@
 using System;
-using System.Diagnostics;
 using System.Linq;
 
 namespace PelnoTec
@@ -287,9 +286,9 @@ namespace PelnoTec
             string s1 = "";
             string s2 = "*.lc_";
             // RIKCAD本体が起動していないとき、RIKCADが起動中なら
-            var z = new ProcessApp();
+            var processApp = new ProcessApp();
             // A result of 0 lists .lcf and .lc_ files. Otherwise only .lc_ files are listed.
-            if (z.ProcessExists("RIKCAD") == 0)
+            if (processApp.ProcessExists("RIKCAD") == 0)
             {
                 s1 = "*.lcf";
                 LabelRIKCAD.Visible = false;
@@ -364,15 +363,13 @@ namespace PelnoTec
 
         private void btlAllOn_Click(object sender, EventArgs e)
         {
-            var loopTo = CheckedListBox.Items.Count - 1;
-            for (int i = 0; i <= loopTo; i++)
+            for (int i = 0; i <= CheckedListBox.Items.Count - 1; i++)
                 CheckedListBox.SetItemChecked(i, true);
         }
 
         private void btnAllClear_Click(object sender, EventArgs e)
         {
-            var loopTo = CheckedListBox.Items.Count - 1;
-            for (int i = 0; i <= loopTo; i++)
+            for (int i = 0; i <= CheckedListBox.Items.Count - 1; i++)
                 CheckedListBox.SetItemChecked(i, false);
         }
 
@@ -458,7 +455,7 @@ namespace PelnoTec
                         try
                         {
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lc_",
-                                                                            (string)(CheckedListBox.Items[p].ToString() + ".lcf"));
+                                                                            CheckedListBox.Items[p].ToString() + ".lcf");
                         }
                         catch (Exception ex)
                         {
@@ -474,7 +471,7 @@ namespace PelnoTec
                         try
                         {
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(_l_path + @"\" + CheckedListBox.Items[p].ToString() + ".lcf",
-                                                                            (string)(CheckedListBox.Items[p].ToString() + ".lc_"));
+                                                                            CheckedListBox.Items[p].ToString() + ".lc_");
                         }
                         catch (Exception ex)
                         {
@@ -487,13 +484,13 @@ namespace PelnoTec
 
 
             // その後、rcfファイルを使用・上書きして新規作成する
-            var tilde_exe = new RikcadConfig();
+            var rikcadConfig = new RikcadConfig();
             // Only ArgumentException is handled. The dialog then stays open with the .pln already
             // copied and the libraries renamed, so pressing OK again stops at the existing-name
             // check.
             try
             {
-                tilde_exe.SyscofSetting(_tgdir);
+                rikcadConfig.SyscofSetting(_tgdir);
             }
             catch (ArgumentException ex)
             {
@@ -505,7 +502,7 @@ namespace PelnoTec
             try
             {
                 // Only ArgumentException is handled here, and the dialog stays open in that case.
-                tilde_exe.SysStart(newplnpath);
+                rikcadConfig.SysStart(newplnpath);
             }
             catch (ArgumentException ex)
             {

@@ -346,11 +346,10 @@ namespace PelnoTec
                 //詳細表示に設定
                 ListViewSearchResult.View = View.Details;
                 //列ヘッダーを追加
-                ColumnHeader columnHeader;
-                columnHeader = ListViewSearchResult.Columns.Add("名前", 270);
-                columnHeader = ListViewSearchResult.Columns.Add("更新日時", 200);
-                columnHeader = ListViewSearchResult.Columns.Add("サイズ", 120);
-                columnHeader = ListViewSearchResult.Columns.Add("場所", 300);
+                ListViewSearchResult.Columns.Add("名前", 270);
+                ListViewSearchResult.Columns.Add("更新日時", 200);
+                ListViewSearchResult.Columns.Add("サイズ", 120);
+                ListViewSearchResult.Columns.Add("場所", 300);
             }
 
             // リストビューのアイテムをソートする

@@ -119,7 +119,6 @@ namespace PelnoTec
             // or the index throws.
             var itemx = (ListViewItem)x;
             var itemy = (ListViewItem)y;
-            string tempstr="";
             if (_columnModes != null && _columnModes.Length > _column)
             {
                 _mode = _columnModes[_column];
@@ -151,14 +150,12 @@ namespace PelnoTec
 
                     if (itemx.SubItems[_column].Text.Contains(" KB"))
                     {
-                        tempstr = itemx.SubItems[_column].Text;
-                        itemx.SubItems[_column].Text = tempstr.Replace(" KB", "");
+                        itemx.SubItems[_column].Text = itemx.SubItems[_column].Text.Replace(" KB", "");
                     }
 
                     if (itemy.SubItems[_column].Text.Contains(" KB"))
                     {
-                        tempstr = itemy.SubItems[_column].Text;
-                        itemy.SubItems[_column].Text = tempstr.Replace(" KB", "");
+                        itemy.SubItems[_column].Text = itemy.SubItems[_column].Text.Replace(" KB", "");
                     }
 
                     //含まれるカンマを全て取り除く

@@ -78,8 +78,7 @@ namespace PelnoTec
             DirectoryInfo[] directories = directoryInfo.GetDirectories();
             foreach (DirectoryInfo subDirectory in directories)
             {
-                TreeNodeEx value = new TreeNodeEx(subDirectory.Name);
-                node.Nodes.Add(value);
+                node.Nodes.Add(new TreeNodeEx(subDirectory.Name));
             }
         }
 
@@ -93,11 +92,10 @@ namespace PelnoTec
             {
                 return;
             }
-            TreeNode treeNode = new TreeNode();
-            treeNode = TreeViewDataDir.SelectedNode;
+            TreeNode treeNode = TreeViewDataDir.SelectedNode;
             if (TreeViewDataDir.Nodes[0] == TreeViewDataDir.SelectedNode)
             {
-                ((Control)c1DockingTabPage2).Enabled = false;
+                c1DockingTabPage2.Enabled = false;
                 RibbonButtonUp.Enabled = false;
                 ToolStripMenuItemUp.Enabled = false;
                 c1DockingTab.SelectedTab = c1DockingTabPage1;
@@ -106,15 +104,15 @@ namespace PelnoTec
             {
                 RibbonButtonUp.Enabled = true;
                 ToolStripMenuItemUp.Enabled = true;
-                ((Control)c1DockingTabPage2).Enabled = true;
+                c1DockingTabPage2.Enabled = true;
             }
             // When listviewLoad_flg is false, only the path label and buttons are updated and the
             // list view keeps its old contents.
             if (listviewLoad_flg)
             {
-                ListFolderItems(treeNode.FullPath.ToString(), WithDetail: false);
+                ListFolderItems(treeNode.FullPath, WithDetail: false);
             }
-            ribbonLabel.Text = TreeViewDataDir.SelectedNode.FullPath.ToString();
+            ribbonLabel.Text = TreeViewDataDir.SelectedNode.FullPath;
             // The info view is rebuilt only while its tab is showing and it belongs to a different
             // folder than the one just selected.
             if (c1DockingTab.SelectedIndex == 1 & label_tmpdirpath.Text != ribbonLabel.Text)
@@ -340,11 +338,11 @@ namespace PelnoTec
             Bitmap bitmap = new Bitmap(w, h);
             Graphics graphics = Graphics.FromImage(bitmap);
             graphics.FillRectangle(Brushes.White, 0, 0, w, h);
-            double ratioW = (double)w / (double)image.Width;
-            double ratioH = (double)h / (double)image.Height;
+            double ratioW = (double)w / image.Width;
+            double ratioH = (double)h / image.Height;
             double ratio = Math.Min(ratioW, ratioH);
-            int drawWidth = (int)((double)image.Width * ratio);
-            int drawHeight = (int)((double)image.Height * ratio);
+            int drawWidth = (int)(image.Width * ratio);
+            int drawHeight = (int)(image.Height * ratio);
             // If the image carries property 20507, that property's bytes are decoded as the source
             // image. Otherwise GDI+ scales the full image.
             int thumbnailIndex = Array.IndexOf(image.PropertyIdList, 20507);
@@ -356,8 +354,7 @@ namespace PelnoTec
             else
             {
                 ImageConverter imageConverter = new ImageConverter();
-                byte[] value = image.PropertyItems[thumbnailIndex].Value;
-                thumbnail = (Image)imageConverter.ConvertFrom(value);
+                thumbnail = (Image)imageConverter.ConvertFrom(image.PropertyItems[thumbnailIndex].Value);
             }
             // The thumbnail is drawn at the computed size whichever source was used, so the
             // property-based image is stretched to drawWidth x drawHeight.
@@ -388,10 +385,9 @@ namespace PelnoTec
             {
                 return;
             }
-            string filePath = "";
             // The thumbnail list stores only file names, so the full path is rebuilt from the
             // current folder label.
-            filePath = ribbonLabel.Text + "\\" + listThumbnailView.SelectedItems[0].Text;
+            string filePath = ribbonLabel.Text + "\\" + listThumbnailView.SelectedItems[0].Text;
             if (File.Exists(filePath))
             {
                 try
@@ -411,9 +407,8 @@ namespace PelnoTec
         /// </summary>
         private void Item_Click()
         {
-            string itemPath = "";
             // Avoids a doubled separator when the label ends in a backslash, as a drive root does.
-            itemPath = (ribbonLabel.Text.EndsWith("\\") ? (ribbonLabel.Text + listView.SelectedItems[0].Text) : (ribbonLabel.Text + "\\" + listView.SelectedItems[0].Text));
+            string itemPath = (ribbonLabel.Text.EndsWith("\\") ? (ribbonLabel.Text + listView.SelectedItems[0].Text) : (ribbonLabel.Text + "\\" + listView.SelectedItems[0].Text));
             if (Directory.Exists(itemPath))
             {
                 // Only the direct children of the selected node are searched, by matching name
@@ -686,7 +681,7 @@ namespace PelnoTec
                 {
                     TreeViewDataDir.SelectedNode = TreeViewDataDir.SelectedNode.Parent;
                     RibbonButtonUp.Enabled = false;
-                    ((Control)c1DockingTabPage2).Enabled = false;
+                    c1DockingTabPage2.Enabled = false;
                 }
                 else
                 {
@@ -755,8 +750,7 @@ namespace PelnoTec
         {
             if (listView.SelectedItems.Count == 1)
             {
-                System.Windows.Forms.ListView listView = new System.Windows.Forms.ListView();
-                listView = sender as System.Windows.Forms.ListView;
+                System.Windows.Forms.ListView listView = sender as System.Windows.Forms.ListView;
                 if (e.KeyCode == Keys.F2 && listView.FocusedItem != null && listView.LabelEdit)
                 {
                     listView.FocusedItem.BeginEdit();
@@ -832,7 +826,6 @@ namespace PelnoTec
         {
             if (listView.SelectedItems.Count == 1)
             {
-                System.Windows.Forms.ListView listView = this.listView;
                 if (listView.FocusedItem != null && listView.LabelEdit)
                 {
                     listView.FocusedItem.BeginEdit();

@@ -6,7 +6,7 @@ using C1.Win.C1Ribbon;
 
 namespace PelnoTec
 {
-    public partial class MainRibbonForm : C1.Win.C1Ribbon.C1RibbonForm
+    public partial class MainRibbonForm : C1RibbonForm
     {
         private void listView_AfterLabelEdit(object sender, LabelEditEventArgs e)
         {
@@ -315,18 +315,18 @@ namespace PelnoTec
 
         private void CopyFilesToDirectory(string[] sourceFiles, string destDir, bool move)
         {
-            foreach (var destPath in sourceFiles)
+            foreach (var sourcePath in sourceFiles)
             {
-                var fileName = Path.GetFileName(destPath);
+                var fileName = Path.GetFileName(sourcePath);
                 var targetPath = Path.Combine(destDir, fileName);
 
-                var ext = Path.GetExtension(destPath);
-                var name1 = Path.GetFileNameWithoutExtension(destPath);
+                var ext = Path.GetExtension(sourcePath);
+                var name1 = Path.GetFileNameWithoutExtension(sourcePath);
 
                 // The source already sits in the target folder. A copy gets a new " - コピー" name,
                 // but a move would overwrite the file with itself, so it is refused. The source is
                 // joined with '\' and the target by Path.Combine, so both are compared with '/'.
-                if (destPath.Replace('\\', '/') == targetPath.Replace('\\', '/'))
+                if (sourcePath.Replace('\\', '/') == targetPath.Replace('\\', '/'))
                 {
                     //ファイルビューでの同じファイルコピーの場合
                     if (move == false)
@@ -350,7 +350,7 @@ namespace PelnoTec
                             // The check is for a file or a folder, chosen by the kind of the
                             // source, so a folder copy is not blocked by a file of the same name
                             // or the other way round.
-                            if (File.Exists(destPath)) //ファイルが存在する場合
+                            if (File.Exists(sourcePath)) //ファイルが存在する場合
                             {
                                 if (!File.Exists(destDir + @"\" + fileName + ext)) break; // 存在しない場合はその名前を使う
                             }
@@ -387,18 +387,18 @@ namespace PelnoTec
 
                 try
                 {
-                    if (File.Exists(destPath)) //ファイルが存在する場合
+                    if (File.Exists(sourcePath)) //ファイルが存在する場合
                     {
                         if (move == false)
                         {
                             // ファイルのコピー
-                            Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(destPath, targetPath,Microsoft.VisualBasic.FileIO.UIOption.AllDialogs,Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                            Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(sourcePath, targetPath,Microsoft.VisualBasic.FileIO.UIOption.AllDialogs,Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
 
                         }
                         else //移動の場合
                         {
                             // ファイルの移動
-                            Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(destPath, targetPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                            Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(sourcePath, targetPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
 
                             // After a move the source paths no longer exist, so the clipboard is
                             // cleared to keep a second paste from failing on missing files.
@@ -408,23 +408,23 @@ namespace PelnoTec
                     }
                     else //ディレクトリの存在チェック
                     {
-                        if (System.IO.Directory.Exists(destPath)) 
+                        if (System.IO.Directory.Exists(sourcePath)) 
                         {
                             if (move == false)
                             {
                                 // フォルダのコピー
                                 //引数に「UIOption.AllDialogs」を指定してダイアログを表示する場合、操作をキャンセルすると例外が発生する
                                 //UICancelOption.DoNothing とすることでキャンセル時に例外が発生しない様にしている
-                                Microsoft.VisualBasic.FileIO.FileSystem.CopyDirectory(destPath, targetPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                                Microsoft.VisualBasic.FileIO.FileSystem.CopyDirectory(sourcePath, targetPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                             }
                             else //移動の場合
                             {
                                 // Moving a folder into itself is skipped, and the loop stops
                                 // there.
-                                if (destPath != destDir)
+                                if (sourcePath != destDir)
                                 {
                                     //フォルダのカット
-                                    Microsoft.VisualBasic.FileIO.FileSystem.MoveDirectory(destPath,
+                                    Microsoft.VisualBasic.FileIO.FileSystem.MoveDirectory(sourcePath,
                                         targetPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
 
                                     Clipboard.Clear(); //クリップボードクリア
@@ -473,9 +473,6 @@ namespace PelnoTec
                                                   MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 return;
             }
-            // 配布フォルダのパス取得
-            var dir = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location);
-
             //日々の作業の場所から取得する
             PathGet pathget = new PathGet();
             // The install path is read again on every click, so a change made in the settings
@@ -516,9 +513,6 @@ namespace PelnoTec
                 MessageBox.Show("現在表示されている階層は存在しない為、新規作成ができません。更新ボタンにて再読み込みを行って下さい。", "レタッチ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 return;
             }
-
-            // 配布フォルダのパス取得
-            var dir = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location);
 
             //日々の作業の場所から取得する
             PathGet pathget = new PathGet();

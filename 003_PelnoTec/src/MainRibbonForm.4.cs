@@ -3,7 +3,6 @@ using System.Windows.Forms;
 using System.Xml;
 using C1.Win.C1Ribbon;
 using System.IO;
-using C1.Win.C1Command;
 using Microsoft.VisualBasic.FileIO;
 using System.Xml.Linq;
 using System.Reflection;
@@ -51,7 +50,6 @@ namespace PelnoTec
             string folder_nm = "建物_" + base_nm;
             try
             {
-                UnCab unCab = new UnCab();
                 // The archive is extracted into the current folder shown in ribbonLabel.
                 UnCab.CabExtractArchive(ofd.FileName, ribbonLabel.Text + "\\" + folder_nm);
             }

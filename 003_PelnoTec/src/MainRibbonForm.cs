@@ -3,7 +3,6 @@ using System.ComponentModel;
 using System.IO;
 using System.Windows.Forms;
 using C1.Win.C1Ribbon;
-using System.Reflection;
 using PelnoTec.Properties;
 using System.Configuration;
 using C1.Win.C1Command;
@@ -554,7 +553,6 @@ namespace PelnoTec
             {
                 // If the user INI has disappeared, nothing is written and the current view state
                 // is lost. Any error while writing is swallowed, so closing is never blocked.
-                string sPath1 = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location);
                 if (File.Exists(Config.INI_USERPATH))
                 {
 

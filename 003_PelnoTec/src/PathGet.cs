@@ -1,7 +1,6 @@
 using System;
 using System.IO;
 using Microsoft.Win32;
-using System.Drawing.Imaging;
 
 namespace PelnoTec
 {

@@ -12,7 +12,6 @@ namespace PelnoTec
         {
             System.Diagnostics.Process[] proc;
 
-            string tProcessName=string.Empty   ;
             int iRtn = 0;
             proc = System.Diagnostics.Process.GetProcesses();
             foreach (System.Diagnostics.Process p in proc)

@@ -2,7 +2,6 @@ using System;
 using System.IO;
 using System.Text;
 using Microsoft.VisualBasic.FileIO;
-using Microsoft.Win32;
 
 namespace PelnoTec
 {
@@ -246,7 +245,7 @@ namespace PelnoTec
         public void SysStart(string filepath)
         {
 
-            string excelFilePath = Path.GetDirectoryName(filepath);
+            string projectDir = Path.GetDirectoryName(filepath);
             try
             {
 
@@ -258,7 +257,7 @@ namespace PelnoTec
                 }
                 // Only direct subfolders are searched. When none match, RIKCAD is started without
                 // copying anything.
-                string[] folderlist = Directory.GetDirectories(excelFilePath, "建物GSM_*", System.IO.SearchOption.TopDirectoryOnly);
+                string[] folderlist = Directory.GetDirectories(projectDir, "建物GSM_*", System.IO.SearchOption.TopDirectoryOnly);
                 foreach (string folderpath in folderlist)
                 {
                     string copypath = Config.RikcadPath + "\\RIKCAD21ﾗｲﾌﾞﾗﾘ\\Work\\" + Path.GetFileName(folderpath);

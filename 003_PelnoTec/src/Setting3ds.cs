@@ -1,6 +1,5 @@
 using System;
 using System.IO;
-using System.Reflection;
 using System.Text;
 
 namespace PelnoTec
@@ -21,7 +20,6 @@ namespace PelnoTec
         {
             string iniStr = "";
 
-            string currentPath = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location);
             IniFileHandler IniFile = new IniFileHandler(Config.INI_USERPATH);
             //Sys_Config.iniの座標入れ替え
             string coodinatNo = IniFile.getValueString("RIKCAD21", "3DSCoodinate");

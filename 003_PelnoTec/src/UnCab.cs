@@ -1,8 +1,6 @@
 using System;
 using System.IO;
 using System.Runtime.InteropServices;
-using Microsoft.Win32;
-using System.Drawing.Imaging;
 
 namespace PelnoTec
 {
