@@ -1,6 +1,4 @@
 Imports System
-Imports System.Diagnostics.Process
-Imports System.Runtime.InteropServices
 Imports System.IO
 ''' <summary>
 ''' The whole reset runs in Load, and every path ends the process, so the form itself is never meant

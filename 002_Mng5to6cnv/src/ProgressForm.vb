@@ -244,7 +244,7 @@ Public Class ProgressForm
         Const strDirOld = "旧物件フォルダ"
         Try
             ' CreateDirectory does nothing if the folder already exists.
-            Dim dirOld As DirectoryInfo = Directory.CreateDirectory(MainForm.dbpath + "\" + strDirOld)
+            Directory.CreateDirectory(MainForm.dbpath + "\" + strDirOld)
         Catch exp As Exception
             MessageBox.Show("旧物件フォルダの作成時にエラーが発生しました。" + vbCrLf + exp.Message, "タブフォルダ生成", MessageBoxButtons.OK, MessageBoxIcon.Error)
             errFlg = 1
@@ -254,7 +254,7 @@ Public Class ProgressForm
             Try
                 For cnt = 0 To tabi - 1
                     If Not Directory.Exists(MainForm.dbpath + "\" + tabname(cnt)) Then
-                        Dim dirOrg As DirectoryInfo = Directory.CreateDirectory(MainForm.dbpath + "\" + tabname(cnt))
+                        Directory.CreateDirectory(MainForm.dbpath + "\" + tabname(cnt))
                     Else
                         '--タブ名重複時はカウントアップ
                         Dim oldplnname As String = tabname(cnt)
@@ -265,7 +265,7 @@ Public Class ProgressForm
                             End If
                             plncnt = plncnt + 1
                         Next
-                        Dim dirOrg As DirectoryInfo = Directory.CreateDirectory(MainForm.dbpath + "\" + tabname(cnt))
+                        Directory.CreateDirectory(MainForm.dbpath + "\" + tabname(cnt))
                     End If
                 Next
 
@@ -345,8 +345,8 @@ Public Class ProgressForm
                     plncnt = plncnt + 1
                 Next
             End If
-            Labeldirname.Text = dirname.ToString()
-            Labelplnname.Text = planname(cnt).ToString()
+            Labeldirname.Text = dirname
+            Labelplnname.Text = planname(cnt)
             LabelMoveDir.Text = MainForm.dbpath + newDirName + "\" + planname(cnt)
             Labelcnt.Text = "(" + (cnt + 1).ToString() + "/" + dt_cnt.ToString() + ")"
             Label2.Text = "フォルダ名 ："
